@@ -1,0 +1,238 @@
+Imports NorraTro.CSS
+Imports cls_Check_Client_Status
+Imports cYishuvimAreas
+
+Module modMain
+
+#Region "Const Variables"
+
+    Friend Const pss As String = "CHANGE_ME_PASSWORD"
+
+    Public Const FileNameLastRestart As String = "LastRestart.txt"
+    Public Const DirNameGeneralData As String = "GeneralData\"
+    Public Const DirNameMedia As String = "Media\"
+
+    Friend Const UserAlarm_On As String = "On"
+    Friend Const UserAlarm_Off As String = "Off"
+    Friend UserAlarmState As String
+
+    Public bsp As cBassPlayer
+
+    Friend Const WebInfoFileName As String = "WebInfo.txt"
+
+#End Region
+
+#Region "Variables"
+
+    Friend ClientStatus1 As ClientStatusRequest
+
+    Friend SecondsForCheck As Int32
+
+    Friend Licence_Must_Check As Boolean
+    Friend Device_Is_Enable_Show_Alarm As Boolean
+
+    Friend Last_Selected_Device_Is_Enable As Boolean
+    Friend Last_Audio_State As Byte
+#End Region
+
+#Region "General"
+
+    Friend frm_Options_Visible As Boolean
+
+#End Region
+
+#Region "Audio State Types"
+
+    Public Const AudioState_Bell As Byte = 0
+    Public Const AudioState_Microphone As Byte = 1
+    Public Const AudioState_EmergencySound As Byte = 2
+    Public Const AudioState_UserAlarm As Byte = 3
+    Public Const AudioState_MusicDir As Byte = 4
+    Public Const AudioState_Siren As Byte = 5
+    Public Const AudioState_Editing As Byte = 6
+
+    Public Const SongsFilename As String = "SongsFilename.txt"
+
+#End Region
+
+#Region "General Data - CountryTypes"
+
+    Public Function GetlblInformationText(ByVal InterfaceLanguage As Byte) As String
+        Return cDictionary.SelectValue("החופשות לפי קובץ", InterfaceLanguage) & """" _
+            & ModPro.pSettings.HolidaysFilename.Replace(".hol", "").Replace(".hol", "").Replace(".Hol", "") _
+            & "״"
+
+    End Function
+
+#End Region
+
+    Friend Sub Wait_Seconds(ByVal seconds As Int32)
+        Dim I32 As Int32
+        For I32 = 0 To seconds * 100
+            Threading.Thread.Sleep(10)
+            Application.DoEvents()
+        Next
+    End Sub
+
+#Region "Change Font Name"
+
+    Friend Sub changeFontName(ByVal selFontName As String, ByVal Enlarge As Single, ByVal frm As Form)
+        For Each Ctrl As Control In frm.Controls
+            Ctrl.Font = New Font(selFontName, Ctrl.Font.Size * Enlarge)
+            Try
+                For Each Ctrl2 As Control In Ctrl.Controls
+                    Ctrl2.Font = New Font(selFontName, Ctrl2.Font.Size * Enlarge)
+                    Try
+                        For Each Ctrl3 As Control In Ctrl2.Controls
+                            Ctrl3.Font = New Font(selFontName, Ctrl3.Font.Size * Enlarge)
+                        Next
+                    Catch ex As Exception
+                    End Try
+                Next
+            Catch ex As Exception
+            End Try
+
+        Next
+    End Sub
+
+    Friend Sub changeFontName(ByVal selFontName As String, ByVal Enlarge As Single, ByVal ts As ToolStrip)
+        '* מין כזה למעבר על כל התת כפתורים והתת תת כפתורים, 
+        '* Dropdown. כשהמשתנה מסוג כפתור שהוא או dropdownbutton
+        Dim ts1 As Object
+        For Each ts1 In ts.Items
+            Try
+                ts1.Font = New Font(selFontName, ts1.Font.Size * Enlarge)
+            Catch ex As Exception
+                ex = ex
+            End Try
+        Next
+    End Sub
+
+    Friend Sub changeFontName(ByVal selFontName As String, ByVal Enlarge As Single, ByVal UC As UserControl)
+        For Each Ctrl As Control In UC.Controls
+            Ctrl.Font = New Font(selFontName, Ctrl.Font.Size * Enlarge)
+            Try
+                For Each Ctrl2 As Control In Ctrl.Controls
+                    Ctrl2.Font = New Font(selFontName, Ctrl2.Font.Size * Enlarge)
+                    Try
+                        For Each Ctrl3 As Control In Ctrl2.Controls
+                            Ctrl3.Font = New Font(selFontName, Ctrl3.Font.Size * Enlarge)
+                        Next
+                    Catch ex As Exception
+                    End Try
+                Next
+            Catch ex As Exception
+            End Try
+
+        Next
+    End Sub
+
+#End Region
+
+#Region "MsgBox"
+
+    Function showMsgOkCancel(ByVal Str As String, ByVal Lang As Byte, ByVal Title As String) As Boolean
+        '*  MsgBox
+        Dim Frm As frmMsgBox = frmMsgBox
+        Frm.btnCancel.Visible = True
+        Frm.btnOK.Left = ((Frm.Width - Frm.btnOK.Width - 30 - Frm.btnCancel.Width) / 2)
+        Frm.btnCancel.Left = Frm.btnOK.Left + Frm.btnOK.Width + 30
+        Frm.btnOK.Text = cDictionary.SelectValue("אשר", Lang)
+        Frm.btnCancel.Text = cDictionary.SelectValue("בטל", Lang)
+        Select Case Lang
+            Case 1
+                Frm.RightToLeftLayout = True
+                Frm.Label1.RightToLeft = Windows.Forms.RightToLeft.Yes
+            Case Else
+                Frm.RightToLeftLayout = False
+                Frm.Label1.RightToLeft = Windows.Forms.RightToLeft.No
+        End Select
+        Frm.Label1.Text = Str
+        Frm.Text = Title
+        Frm.Visible = False
+        Frm.ShowDialog()
+        Return Frm.prExitOK
+    End Function
+
+    Public Sub showMsg(ByVal Str As String, ByVal Lang As Byte, ByVal Title As String)
+        '*  MsgBox
+        If dtEvents IsNot Nothing Then
+            dtEvents.AcceptChanges()
+        End If
+        Dim frm As frmMsgBox = frmMsgBox
+        With frm
+            .btnCancel.Visible = False
+            .btnOK.Left = (frm.Width - frm.btnOK.Width) / 2
+            .btnOK.Text = cDictionary.SelectValue("אשר", Lang)
+            Select Case Lang
+                Case 1
+                    .RightToLeftLayout = True
+                    .Label1.RightToLeft = Windows.Forms.RightToLeft.Yes
+                Case Else
+                    .RightToLeftLayout = False
+                    .Label1.RightToLeft = Windows.Forms.RightToLeft.No
+            End Select
+            .Label1.Text = Str
+            .Text = Title
+            .TopMost = True
+
+            .Show()
+            My.Application.DoEvents()
+        End With
+    End Sub
+
+    Public LocMsgBoxFrm As Point
+
+#End Region
+
+#Region "Path"
+
+    Public MainPath As String
+
+    Public MainMediaPath As String
+
+#End Region
+
+    Public Function GetAllAreasNames(ByVal Str() As String) As String
+        Dim Str1 As String = ""
+        For i As Int16 = 0 To Str.Length - 1
+            Str1 &= Str(i)
+            If i < Str.Length - 1 Then
+                Str1 &= "!@!"
+            End If
+        Next
+        Return Str1
+    End Function
+
+    Public Function GetAreaName(ByVal Index As Int16, ByVal Str As String) As String
+        Dim p() As String = Split(Str, "!@!")
+        Try
+            Return p(Index)
+        Catch ex As Exception
+            Return "NNN"
+        End Try
+    End Function
+
+
+    Public DtLocations As DataTable
+    Public dvLocations As DataView
+    Public FreeAlarmsCount As Int32
+    Public OperationCode As String
+
+    Public Const Mode_Alarms As Byte = 1
+    Public TempTp As CSS.PlaceProperties
+
+#Region "New Licence"
+    Public Const Licence_Stage_Free As Byte = 0
+    Public Const Licence_Stage_Premium As Byte = 1
+    Public Const Licence_Stage_Advance As Byte = 2
+#End Region
+
+#Region "CheckWeb - Oref, Test, None"
+    Friend Const CheckWeb_Oref As String = "Oref"
+    Friend Const CheckWeb_Test As String = "Test"
+    Friend Const CheckWeb_None As String = "None"
+    Friend Const DN_Media As String = "Media\"
+#End Region
+
+End Module
