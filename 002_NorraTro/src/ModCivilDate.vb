@@ -185,7 +185,7 @@ E:          Return CivilDate(9999, 9, 9, 12.0)
         ' case has no Case Else, so an out-of-range index there returns "".
         WeekDayNameLang = ""
         Select Case MyLanguage
-            Case LanguageIndex.English
+            Case cLanguage.English
                 Select Case i
                     Case 1 : WeekDayNameLang = "Sunday"
                     Case 2 : WeekDayNameLang = "Monday"
@@ -199,7 +199,7 @@ E:          Return CivilDate(9999, 9, 9, 12.0)
                     Case Else : WeekDayNameLang = "אין"
 
                 End Select
-            Case LanguageIndex.Arabic
+            Case cLanguage.Arabic
                 Select Case i
                     Case 1 : WeekDayNameLang = "یکشنبه"
                     Case 2 : WeekDayNameLang = "دوشنبه"
@@ -212,7 +212,7 @@ E:          Return CivilDate(9999, 9, 9, 12.0)
 
                 End Select
 
-            Case LanguageIndex.German
+            Case cLanguage.Yiddish
 
                 Select Case i
                     Case 1 : WeekDayNameLang = "זונטאג"
@@ -716,8 +716,8 @@ E:          Return CivilDate(9999, 9, 9, 12.0)
     End Function
     Public Function LangLoaziMonthName(ByVal Month As Int16, ByVal MyLanguage As Byte) As String
         Select Case MyLanguage
-            Case LanguageIndex.Hebrew : Return LmonthNameHeb(Month)
-            Case LanguageIndex.English : Return LmonthNameEng(Month)
+            Case cLanguage.Hebrew : Return LmonthNameHeb(Month)
+            Case cLanguage.English : Return LmonthNameEng(Month)
             Case Else : Return LmonthNameEng(Month)
 
         End Select
@@ -1003,7 +1003,7 @@ E:          Return CivilDate(9999, 9, 9, 12.0)
 
 #End Region
     Function JdToZman(ByVal JD As Double, ByVal TP As CSS.PlaceProperties,
-                      ByVal SelViewOption As String, Optional ByVal TextLanguage As Byte = LanguageIndex.English,
+                      ByVal SelViewOption As String, Optional ByVal TextLanguage As Byte = cLanguage.English,
                       Optional ByVal SelNusach As String = "אשכנז", Optional ByVal Details As String = "",
                       Optional ByVal Add_Plus_Minus_Sign As Boolean = False) As String
         ' Every view option returns an empty string until Password_Is_True is set.

@@ -1,0 +1,3 @@
+Public Class cSettings
+
+End Class

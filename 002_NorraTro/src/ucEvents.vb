@@ -1,0 +1,3 @@
+Public Class ucEvents
+
+End Class

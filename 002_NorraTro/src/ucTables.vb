@@ -1,0 +1,3 @@
+Public Class ucTables
+
+End Class

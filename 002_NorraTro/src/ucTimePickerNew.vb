@@ -1,0 +1,3 @@
+Public Class ucTimePickerNew
+
+End Class
