@@ -1,0 +1,195 @@
+Imports cls_Check_Client_Status
+
+Public Class frmMain
+    Private myState As Byte = 2   'State: 0=edit 1=simulation 2=real time 3=emergency
+    Friend LastFrmMainState As Byte
+    Friend conAudioState As Byte = AudioState_Bell
+    Private myInterfaceLanguage As Byte
+    Private myLocation As CSS.PlaceProperties
+    Private myClientStatus As String = ""
+    Friend conCheckWebState As String = CheckWeb_None
+    Friend conInternetConnection As Boolean
+    Friend prClientId As String = ""
+    Friend sc1 As New cSerialCode
+    Private Gate1 As Gate
+
+    Public Sub New()
+        ' Paths, dictionary, settings and the date engine come first: the controls built by
+        ' InitializeComponent read them.
+        MainPath = My.Application.Info.DirectoryPath & "\"
+        MainMediaPath = Read_Media_Path()
+        cDictionary.InsertDictionary()
+        pSettings.LoadSettings(MainPath & "Setting.txt")
+        Gate1 = New Gate(pss)
+        OpenProtocolFile(MainPath & DirNameGeneralData & ProtocolFileName)
+        OpenHolidaysNewTable(MainPath & "Holidays\" & pSettings.HolidaysFilename)
+        OpenEmergencySoundsFile(MainPath & "Emergency Sounds\EmergencySounds.txt")
+        OpenAudioSourcesFile(MainPath & DirNameGeneralData & "AudioSources.dat")
+        Update_Audio_Devices()
+        myLocation = PlaceDataByNumber(0)
+
+        InitializeComponent()
+    End Sub
+
+    Private Sub frmMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        With Now
+            RefreshDtEventsTables(CivilDateToHebrew_Date(CivilDate(.Year, .Month, .Day, .TimeOfDay.TotalHours), myLocation.nTimeZone).Year)
+        End With
+
+        ClientStatus1 = New ClientStatusRequest
+        ClientStatus1.prMainPath = MainPath & DirNameGeneralData
+        AddHandler ClientStatus1.Clients_List_Downloaded, AddressOf Clients_List_Downloaded_Sub
+        SecondsForCheck = 3600
+        Clients_List_Downloaded_Sub(False)
+
+        With ucMain1
+            .conPlace = myLocation
+            ConInterfaceLanguage = pSettings.InterfaceLanguage
+            .conBackColor = All_BackColor
+            .conCalendarType = pSettings.sel_Calendar_Type
+            If pSettings.SplitterDistance > 0 Then .SC1.SplitterDistance = pSettings.SplitterDistance
+            .prShowCalendar = pSettings.ShowCalendar
+            conIsJewish = pSettings.Is_Jewish
+            tsbRestart.Visible = pSettings.ShowRestartBtn
+            With Now
+                ucMain1.conCivilDate = CivilDate(.Year, .Month, .Day, .TimeOfDay.TotalHours)
+            End With
+            .AfterLoad = True
+        End With
+        conState = 2
+        conIsHide = pSettings.Is_Hide
+    End Sub
+
+    Private Sub frmMain_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        bsp.CloseClip()
+        pSettings.SaveSettings(MainPath & "Setting.txt")
+        SaveProtocolFile(MainPath & DirNameGeneralData & ProtocolFileName, DtProtocol)
+    End Sub
+
+    ''' <summary>
+    ''' The list can be read only with the vendor's key, which is not part of the program, so
+    ''' without it the answer is "Status_No_File".
+    ''' </summary>
+    Private Sub Clients_List_Downloaded_Sub(ByVal OK As Boolean)
+        Dim Details As String = "", Client_ID As String = ""
+        Dim File_Expiration_date, Client_Expiration_date As Date
+        conInternetConnection = ClientStatus1.prInternetConnction
+        conClientStatus = ClientStatus1.GetClientStatus(sc1.GetMacAddress()(0), Details, File_Expiration_date, Client_Expiration_date, Client_ID)
+        If Client_ID <> "" Then prClientId = Client_ID
+    End Sub
+
+    Public Property conState() As Byte
+        Get
+            Return myState
+        End Get
+        Set(ByVal Value As Byte)
+            myState = Value
+            ucMain1.conState = Value
+            tsbEdit.Checked = Value = 0
+            tsbSimulation.Checked = Value = 1
+            tsbRealTime.Checked = Value = 2
+            tsbEmergency.Checked = Value = 3
+            SetMeText(ConInterfaceLanguage)
+        End Set
+    End Property
+
+    Public Property ConInterfaceLanguage() As Byte
+        Get
+            Return myInterfaceLanguage
+        End Get
+        Set(ByVal Value As Byte)
+            myInterfaceLanguage = Value
+            pSettings.InterfaceLanguage = Value
+            ucMain1.conInterfaceLanguage = Value
+            If Value = 0 Then Me.RightToLeft = RightToLeft.No Else Me.RightToLeft = RightToLeft.Yes
+            tsbEdit.Text = SelectValue("עריכה", Value)
+            tsbSimulation.Text = SelectValue("סימולציה", Value)
+            tsbRealTime.Text = SelectValue("זמן אמת", Value)
+            tsbEmergency.Text = SelectValue("חירום", Value)
+            tsbHolidays.Text = SelectValue("רשימת החופשות", Value)
+            tsbOptions.Text = SelectValue("אפשרויות", Value)
+            tsbRestart.Text = SelectValue("אתחול", Value)
+            SetMeText(Value)
+        End Set
+    End Property
+
+    Public Property conLocation() As CSS.PlaceProperties
+        Get
+            Return myLocation
+        End Get
+        Set(ByVal Value As CSS.PlaceProperties)
+            myLocation = Value
+            ucMain1.conPlace = Value
+        End Set
+    End Property
+
+    Public Property conIsJewish() As Boolean
+        Get
+            Return pSettings.Is_Jewish
+        End Get
+        Set(ByVal Value As Boolean)
+            pSettings.Is_Jewish = Value
+            ucMain1.conIsJewish = Value
+        End Set
+    End Property
+
+    Public Property conIsHide() As Boolean
+        Get
+            Return pSettings.Is_Hide
+        End Get
+        Set(ByVal Value As Boolean)
+            pSettings.Is_Hide = Value
+            If Value Then Me.Hide()
+        End Set
+    End Property
+
+    Public Property conClientStatus() As String
+        Get
+            Return myClientStatus
+        End Get
+        Set(ByVal Value As String)
+            myClientStatus = Value
+            ucMain1.conClientStatus = Value
+            SetMeText(ConInterfaceLanguage)
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' The title shows the program, the state, the holidays file, the audio device and the licence
+    ''' status.
+    ''' </summary>
+    Public Sub SetMeText(ByVal Lang As Byte)
+        Dim StateKeys() As String = {"עריכה", "סימולציה", "זמן אמת", "חירום"}
+        Me.Text = "NorraTro - " & SelectValue(StateKeys(myState Mod 4), Lang) & " - " & GetlblInformationText(Lang) &
+            " - " & pSettings.AudioDeviceName & " - " & myClientStatus
+    End Sub
+
+    Private Sub tsbEdit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsbEdit.Click
+        conState = 0
+    End Sub
+
+    Private Sub tsbSimulation_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsbSimulation.Click
+        conState = 1
+    End Sub
+
+    Private Sub tsbRealTime_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsbRealTime.Click
+        conState = 2
+    End Sub
+
+    Private Sub tsbEmergency_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsbEmergency.Click
+        conState = 3
+        ucMain1.conShowEmergency = True
+    End Sub
+
+    Private Sub tsbHolidays_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsbHolidays.Click
+        frmHolidays.ShowDialog(Me)
+    End Sub
+
+    Private Sub tsbOptions_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsbOptions.Click
+        frmOptions.ShowDialog(Me)
+    End Sub
+
+    Private Sub tsbRestart_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsbRestart.Click
+        Application.Restart()
+    End Sub
+End Class
