@@ -91,7 +91,7 @@ Public Class Gate
     ''' dtDescriptionDictionary, which is declared outside this class.
     ''' </summary>
     Public Sub New(ByVal Password As String)
-        Dim Dummy As String = Check_Password(Password)
+        Check_Password(Password)
         MySP = PlaceDataByNumber(0)
         dtLocations = ModFiles.ConvertTextToDataTable(My.Resources.res_Fixed_Texts.WorldPlc)
         dtDescriptionDictionary = ModFiles.ConvertTextToDataTable(My.Resources.res_Fixed_Texts.Day_Description)

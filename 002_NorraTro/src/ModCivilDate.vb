@@ -15,9 +15,7 @@ Public Module ModCivilDate
     Public Function DateToJD(ByVal MyDate As DateTime, ByVal TimeZone As Single) As Double
         Dim JD As Double
         Dim Hrs As Double = MyDate.TimeOfDay.TotalHours
-        ' At midnight Hrs is 0, and this tiny nudge keeps the JD off the exact half-day
-        ' boundary, where rounding in NJDTLD could pick either day. For any nonzero Hrs the
-        ' nudge is below Single precision and has no effect.
+        ' The tiny nudge is below the precision of the JD and has no effect.
         LDTNJD(JD, TimeZone, 0, CShort(MyDate.Year), CShort(MyDate.Month), CShort(MyDate.Day), CSng(Hrs + 0.0000000001))
         Return JD
     End Function
@@ -533,10 +531,10 @@ E:          Return CivilDate(9999, 9, 9, 12.0)
         Hours = modMathematics.FNW24(Hours)
         ' reverse JD into date ------------ JD --------
         Try
-            ' CInt rounds to the nearest integer, so every local time from midnight to just
+            ' Int(x + 0.5) rounds half up, so every local time from midnight to just
             ' before the next midnight maps to the whole JD of that day's local noon. An
             ' overflow ends the Sub with the date outputs unchanged.
-            m = CInt(JD + (TimeZone + Summer) / 24)
+            m = CInt(Int(JD + (TimeZone + Summer) / 24 + 0.5))
             ' match calendar date with JD - local time
         Catch ex As Exception
             Exit Sub

@@ -319,6 +319,8 @@ Public Module ModHebDate
 
 
             Case 11
+                ' The weekday is read from the real month, before the leap-year shift.
+                If IsLeap(MyHebDate.Year) Then MyHebDate.Month += 1
                 Dim Wd As Short = HebDateToDay(MyHebDate, 0)
                 ' The Av fast is on the 9th unless it is Shabbat, and on the 10th when that is
                 ' weekday 1.
@@ -1853,10 +1855,12 @@ Shovavim:
                         If Chool Then C = "ח׳ דפסח" Else C = "אסרו חג"
 
 
+                    Case 25
+                        If DayNamePro.Zioni And Wd = 5 Then C = "יום השואה והגבורה"
                     Case 26
                         If DayNamePro.Zioni Then
 
-                            If Wd <> 7 And Wd <> 1 Then
+                            If Wd <> 6 And Wd <> 1 Then
                                 C = "יום השואה והגבורה"
                             End If
                         End If

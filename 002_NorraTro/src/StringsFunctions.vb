@@ -24,6 +24,7 @@ Module StringsFunctions
 
     Function StringToTimeSpan(ByVal Str As String) As TimeSpan
         Str = Str.ToLower
+        Dim AmPm As Boolean = Str.Contains("am") Or Str.Contains("pm")
         Str = Str.Replace("am", "").Trim
         Dim Pm As Int16 = 0
         ' "pm" adds 12 hours, so "7:30 pm" gives 19:30:00.
@@ -32,6 +33,8 @@ Module StringsFunctions
             Str = Str.Replace("pm", "").Trim
         End If
         Dim A() As String = Split(Str, ":")
+        ' With "am" or "pm" the hour 12 counts as 0, so "12 am" is 00:00 and "12 pm" is 12:00.
+        If AmPm And Val(A(0)) = 12 Then A(0) = "0"
 
         Select Case A.Length - 1
             Case 0

@@ -373,7 +373,7 @@ Public Class cBassPlayer
 
         ' Write encloses the text in quotes and adds no line end, hence the explicit vbCrLf. File
         ' number 1 must not already be open elsewhere, or FileOpen throws.
-        FileOpen(1, MainPath & "LogFile.txt", OpenMode.Append)
+        FileOpen(1, MainPath & "GeneralData\LogFile.txt", OpenMode.Append)
         Write(1, Now.ToString & "-" & Txt & vbCrLf)
         FileClose(1)
     End Sub

@@ -3,8 +3,7 @@ Public Class cHebrewDate
     Private MyHebDate As CSS.Hebrew_Date
 
     Public Sub New(ByVal Password As String)
-        Dim Dummy As String
-        Dummy = modSecurity.Check_Password(Password)
+        modSecurity.Check_Password(Password)
     End Sub
 
     ''' <summary>

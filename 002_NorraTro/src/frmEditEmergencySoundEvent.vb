@@ -23,13 +23,13 @@ Public Class frmEditEmergencySoundEvent
             lblRepeat.Text = cDictionary.SelectValue("חזרות", InterfaceLanguage)
             lblMusic.Text = cDictionary.SelectValue("קובץ האודיו", InterfaceLanguage)
             Select Case InterfaceLanguage
-                Case eLanguages.English
+                Case cLanguage.English
                     Me.RightToLeft = Windows.Forms.RightToLeft.Yes
                     changeFontName("Arial", 1, Me)
-                Case eLanguages.Arabic
+                Case cLanguage.Arabic
                     Me.RightToLeft = Windows.Forms.RightToLeft.Yes
                     changeFontName("Sakkal majalla", 1, Me)
-                Case eLanguages.Hebrew
+                Case cLanguage.Hebrew
                     Me.RightToLeft = Windows.Forms.RightToLeft.Yes
                     changeFontName("Arial", 1, Me)
             End Select
@@ -43,7 +43,7 @@ Public Class frmEditEmergencySoundEvent
                 If FileExist(fileName) Then
                     ' CByte raises an overflow for a volume above 255, which the Catch below
                     ' reports.
-                    bsp.Play_Playlist(New String() {fileName}, CByte(Val(dvAudioSourcesEnable(AudioSourceTypes.SoundsEffects).Item("Volume"))), True)
+                    bsp.Play_Playlist(New String() {fileName}, CByte(Val(dvAudioSourcesEnable(AudioState_EmergencySound).Item("Volume"))), True)
                     btnPlay.BackgroundImage = My.Resources.Pause
                     PlayPause = False
                 Else

@@ -9,13 +9,13 @@ Public Class frmEqual
         Set(ByVal value As Byte)
             InterfaceLanguage = value
             Select Case InterfaceLanguage
-                Case cLanguage.eLanguage.Hebrew
+                Case cLanguage.Hebrew
                     Me.RightToLeft = Windows.Forms.RightToLeft.Yes
                     changeFontName("Arial", 1, Me)
-                Case cLanguage.eLanguage.Arabic
+                Case cLanguage.Arabic
                     Me.RightToLeft = Windows.Forms.RightToLeft.Yes
                     changeFontName("Sakkal majalla", 1, Me)
-                Case cLanguage.eLanguage.English
+                Case cLanguage.English
                     Me.RightToLeft = Windows.Forms.RightToLeft.Yes
                     changeFontName("Arial", 1, Me)
             End Select

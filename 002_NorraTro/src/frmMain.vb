@@ -7,7 +7,9 @@ Public Class frmMain
     Private myInterfaceLanguage As Byte
     Private myLocation As CSS.PlaceProperties
     Private myClientStatus As String = ""
-    Friend conCheckWebState As String = CheckWeb_None
+    Private myCheckWebState As String = CheckWeb_None
+    Private Const OrefAlertsAddress As String = "https://www.oref.org.il/WarningMessages/alert/alerts.json"
+    Private Yishuvim1 As New cYishuvimAreas.cYishuvimAreas("sfjskjfs45395")
     Friend conInternetConnection As Boolean
     Friend prClientId As String = ""
     Friend sc1 As New cSerialCode
@@ -32,6 +34,7 @@ Public Class frmMain
     End Sub
 
     Private Sub frmMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        IO.Directory.CreateDirectory(MainPath & PathEventsTables)
         With Now
             RefreshDtEventsTables(CivilDateToHebrew_Date(CivilDate(.Year, .Month, .Day, .TimeOfDay.TotalHours), myLocation.nTimeZone).Year)
         End With
@@ -153,6 +156,37 @@ Public Class frmMain
             SetMeText(ConInterfaceLanguage)
         End Set
     End Property
+
+    Public Property conCheckWebState() As String
+        Get
+            Return myCheckWebState
+        End Get
+        Set(ByVal Value As String)
+            myCheckWebState = Value
+            tmrCheckSiren.Enabled = Value <> CheckWeb_None
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' While an alert names the chosen locality or its area, the siren plays instead of the bells.
+    ''' </summary>
+    Private Sub tmrCheckSiren_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tmrCheckSiren.Tick
+        If conCheckWebState = CheckWeb_None Or pSettings.AlarmYishuv = "" Then Exit Sub
+        Dim Feed As String = GetTextFromUrl(If(conCheckWebState = CheckWeb_Test, pSettings.AlarmTestAddress, OrefAlertsAddress))
+        Dim Area As String = pSettings.AlarmYishuv
+        Dim i As Integer = Yishuvim1.dvYishuvim.Find(pSettings.AlarmYishuv)
+        If i >= 0 Then Area = Yishuvim1.dvYishuvim(i)(cYishuvimAreas.cYishuvimAreas.Yish_Area_a_Num)
+        Dim IsAlert As Boolean = Feed.Contains(pSettings.AlarmYishuv) Or Feed.Contains(Area)
+        If IsAlert And conAudioState <> AudioState_Siren Then
+            conAudioState = AudioState_Siren
+            bsp.CloseClip()
+            bsp.Play_Playlist(New String() {MainPath & "Alarms\" & pSettings.AlarmSoundFileName}, Val(dvAudioSourcesEnable(AudioState_Siren)("Volume")), True)
+            WriteProtocolRow(ucMain1.conCivilDate, pSettings.AlarmSoundFileName, "", pSettings.AlarmYishuv)
+        ElseIf Not IsAlert And conAudioState = AudioState_Siren Then
+            conAudioState = AudioState_Bell
+            bsp.CloseClip()
+        End If
+    End Sub
 
     ''' <summary>
     ''' The title shows the program, the state, the holidays file, the audio device and the licence

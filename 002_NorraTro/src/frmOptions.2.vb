@@ -12,7 +12,7 @@ Imports System.Data.OleDb
 Partial Public Class frmOptions
     Inherits System.Windows.Forms.Form
 
-    Private cYishuvim1 As New cYishuvimAreas.cYishuvimAreas("<CYISHUVIM_KEY>")
+    Private cYishuvim1 As New cYishuvimAreas.cYishuvimAreas("sfjskjfs45395")
     Dim myPlay_Or_Stop As Boolean = False
     ''' <summary>
     ''' Sets the logo, contact links and which alert options are visible for each program kind.
@@ -101,7 +101,7 @@ Partial Public Class frmOptions
     ''' </summary>
     Private Sub SetDG(ByRef selDg As DataGridView)
         Try
-            switch_language()
+            conInterfaceLanguage = InterfaceLanguage
 
             Dim updateMode As DataSourceUpdateMode =
                 DataSourceUpdateMode.OnPropertyChanged
@@ -450,9 +450,10 @@ Partial Public Class frmOptions
         End If
 
 
-        ' Row 3 of dvAudioSourcesEnable holds the manual bell volume. NumericUpDown throws if the
+        ' Rows 3 and 4 of dvAudioSourcesEnable hold the manual bell and music folder volumes. NumericUpDown throws if the
         ' value is outside its Minimum..Maximum.
         nudMauelBellVolume.Value = dvAudioSourcesEnable.Item(3)("Volume")
+        nudMusicDir.Value = dvAudioSourcesEnable.Item(4)("Volume")
 
         ' For example, index 4 with three listed devices becomes 0. It stays 0 even when the list
         ' is empty.
@@ -540,5 +541,237 @@ Partial Public Class frmOptions
 
     End Sub
 
+    Private Sub rbnPages_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbnAbout.CheckedChanged, rbnLanguage.CheckedChanged, rbnFeedback.CheckedChanged, rbnLicence.CheckedChanged, rbnSiren.CheckedChanged, rbnCleverSign.CheckedChanged, rbnCalendar.CheckedChanged, rbnManuelBell_audioDevices.CheckedChanged, rbnMusicFolder.CheckedChanged, rbnOther.CheckedChanged
+        ' The buttons stand in the order of Tc1's pages.
+        Dim Buttons() As RadioButton = {rbnAbout, rbnLanguage, rbnFeedback, rbnLicence, rbnSiren, rbnCleverSign, rbnCalendar, rbnManuelBell_audioDevices, rbnMusicFolder, rbnOther}
+        If Not CType(sender, RadioButton).Checked Then Exit Sub
+        Tc1.SelectedIndex = Array.IndexOf(Buttons, CType(sender, RadioButton))
+        ' A program that is not registered is offered the licence request form.
+        If sender Is rbnLicence AndAlso (frmMain.conClientStatus = "Status_Unregistered" Or frmMain.conClientStatus = "Status_No_File") Then
+            Dim frm As New frmOfferLicence
+            frm.prInterfaceLanguage = InterfaceLanguage
+            frm.uc1.SetData(frmMain.prClientId)
+            frm.ShowDialog(Me)
+            uc1.SetData(frmMain.prClientId)
+        End If
+    End Sub
+
+    Private Sub rbnArabic_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbnArabic.CheckedChanged
+        If Not AfterNew Then Exit Sub
+        If rbnArabic.Checked Then
+            frmMain.ConInterfaceLanguage = 2
+            conInterfaceLanguage = 2
+
+        End If
+    End Sub
+
+    Private Sub rbnEY_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbnEY.CheckedChanged, rbnHL.CheckedChanged
+        ' Israel or abroad is the place's region (IsChool); the place keeps its coordinates.
+        If Not AfterNew OrElse IsChool(frmMain.conLocation) = rbnHL.Checked Then Exit Sub
+        Dim Place As CSS.PlaceProperties = frmMain.conLocation
+        Place.sRegion = If(rbnHL.Checked, "", "Israel")
+        frmMain.conLocation = Place
+    End Sub
+
+    Private Sub rbnJewish_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbnJewishYes.CheckedChanged, rbnJewishNo.CheckedChanged
+        If Not AfterNew OrElse Not CType(sender, RadioButton).Checked Then Exit Sub
+        frmMain.conIsJewish = rbnJewishYes.Checked
+    End Sub
+
+    Private Sub rbnCheckWeb_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbnCheckOrefWeb.CheckedChanged, rbnCheckTestWeb.CheckedChanged, rbnDontCheck.CheckedChanged
+        If Not AfterNew OrElse Not CType(sender, RadioButton).Checked Then Exit Sub
+        If sender Is rbnCheckOrefWeb Then frmMain.conCheckWebState = CheckWeb_Oref
+        If sender Is rbnCheckTestWeb Then frmMain.conCheckWebState = CheckWeb_Test
+        If sender Is rbnDontCheck Then frmMain.conCheckWebState = CheckWeb_None
+    End Sub
+
+    Private Sub chkShowCalendar_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkShowCalendar.CheckedChanged
+        ' prShowCalendar also keeps the value in pSettings.
+        frmMain.ucMain1.prShowCalendar = chkShowCalendar.Checked
+    End Sub
+
+    Private Sub chkShowRestartBtn_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkShowRestartBtn.CheckedChanged
+        pSettings.ShowRestartBtn = chkShowRestartBtn.Checked
+        frmMain.tsbRestart.Visible = chkShowRestartBtn.Checked
+    End Sub
+
+    Private Sub chkShowSimulationButton_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkShowSimulationButton.CheckedChanged
+        frmMain.tsbSimulation.Visible = chkShowSimulationButton.Checked
+    End Sub
+
+    Private Sub chkInternet_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkInternet.CheckedChanged
+        frmMain.conInternetConnection = chkInternet.Checked
+    End Sub
+
+    Private Sub chkUnique_Media_Path_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkUnique_Media_Path.CheckedChanged
+        pSettings.Unique_Media_Path = chkUnique_Media_Path.Checked
+    End Sub
+
+    Private Sub txtSupportPhone_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSupportPhone.TextChanged
+        ' The designer's sample text, set before AfterNew, is not kept.
+        If AfterNew Then pSettings.Support_Phone = txtSupportPhone.Text
+    End Sub
+
+    Private Sub txtTestAddress_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTestAddress.TextChanged
+        If AfterNew Then pSettings.AlarmTestAddress = txtTestAddress.Text
+    End Sub
+
+    Private Sub cmbYishuvim_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbYishuvim.SelectedIndexChanged, cmbYishuvim.TextChanged
+        ' Load fills and sets the combo too; as in cmbAudioDevices, only a change made while it has
+        ' focus is kept. txtAreaAlarmStr follows the place through its binding.
+        If cmbYishuvim.Focused Then pSettings.AlarmYishuv = cmbYishuvim.Text
+    End Sub
+
+    Private Sub nudMauelBellVolume_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nudMauelBellVolume.ValueChanged
+        If AfterNew Then dvAudioSourcesEnable(AudioState_UserAlarm)("Volume") = nudMauelBellVolume.Value
+    End Sub
+
+    Private Sub nudMusicDir_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nudMusicDir.ValueChanged
+        If AfterNew Then dvAudioSourcesEnable(AudioState_MusicDir)("Volume") = nudMusicDir.Value
+    End Sub
+
+    Private Sub btnSelectManuelAlarmFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectManuelAlarmFile.Click
+        ' The file is copied into the media folder and kept by name, as the events keep theirs.
+        Dim FileName As String = SelectFileName(lblManuelAlarmFile.Text, "mp3", MainMediaPath, New OpenFileDialog, SelectValue("הקובץ הנבחר הוא מספריה אחרת. העתק לספריית המדיה?", InterfaceLanguage))
+        If FileName = "" Then Exit Sub
+        pSettings.ManuelFileName = FileName
+        lblManuelAlarmFile.Text = FileName
+    End Sub
+
+    Private Sub btnSelMusicDirectory_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelMusicDirectory.Click
+        Dim dir As New FolderBrowserDialog
+        dir.SelectedPath = lblMusicDirectory.Text
+        If dir.ShowDialog <> Windows.Forms.DialogResult.OK Then Exit Sub
+        pSettings.SelMusicDir = dir.SelectedPath
+        lblMusicDirectory.Text = dir.SelectedPath
+    End Sub
+
+    Private Sub btnPlayUserAlarm_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPlayUserAlarm.Click, btnPlayMusicFolder.Click
+        ' As in the siren preview, nothing plays while the licence is off. The bells wait while a
+        ' preview plays; either button stops whatever preview is playing.
+        If frmMain.conClientStatus = "Status_Off" Then
+            Beep()
+        ElseIf frmMain.conAudioState = AudioState_UserAlarm Or frmMain.conAudioState = AudioState_MusicDir Then
+            frmMain.conAudioState = AudioState_Bell
+            bsp.CloseClip()
+        ElseIf sender Is btnPlayUserAlarm Then
+            frmMain.conAudioState = AudioState_UserAlarm
+            bsp.Play_Playlist(New String() {MainMediaPath & pSettings.ManuelFileName}, nudMauelBellVolume.Value, False)
+        Else
+            frmMain.conAudioState = AudioState_MusicDir
+            bsp.prMusicDir = pSettings.SelMusicDir
+            bsp.prVolume = nudMusicDir.Value
+            bsp.Play()
+        End If
+    End Sub
+
+    Private Sub btnSelectMediaFolder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectMediaFolder.Click
+        Dim dir As New FolderBrowserDialog
+        dir.SelectedPath = MainMediaPath
+        If dir.ShowDialog <> Windows.Forms.DialogResult.OK Then Exit Sub
+        ' The path ends in "\" as Read_Media_Path gives it.
+        MainMediaPath = dir.SelectedPath & "\"
+        Save_Media_Path(MainMediaPath)
+        lblMediaFolder.Text = MainMediaPath
+    End Sub
+
+    Private Sub btnAlarmSound_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAlarmSound.Click
+        ' The siren plays MainPath\Alarms\<AlarmSoundFileName>, so the file is copied there.
+        Dim FileName As String = SelectFileName(lblAlarmSound.Text, "mp3", MainPath & "Alarms\", New OpenFileDialog, SelectValue("הקובץ הנבחר הוא מספריה אחרת. העתק לספריית המדיה?", InterfaceLanguage))
+        If FileName = "" Then Exit Sub
+        pSettings.AlarmSoundFileName = FileName
+        lblAlarmSound.Text = FileName
+    End Sub
+
+    Private Sub btnPlaySiren_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPlaySiren.Click
+        myPlay_Or_Stop = Not myPlay_Or_Stop
+        Play_Or_Stop_Sub(myPlay_Or_Stop)
+    End Sub
+
+    Private Sub btnCheckLicenceStatus_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCheckLicenceStatus.Click
+        ' The answer comes back through Clients_List_Downloaded, which frmMain turns into conClientStatus.
+        ClientStatus1.clients_List_request()
+    End Sub
+
+    Private Sub btnImport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnImport.Click
+        Dim ofd As New OpenFileDialog
+        If ofd.ShowDialog <> Windows.Forms.DialogResult.OK Then Exit Sub
+        ' ClientStatus1 reads its list from prMainPath & prLocalFilename.
+        IO.File.Copy(ofd.FileName, ClientStatus1.prMainPath & "cl_lst.ttt", True)
+        ClientStatus1.prLocalFilename = "cl_lst.ttt"
+        Dim Details As String = "", Client_ID As String = frmMain.prClientId
+        frmMain.conClientStatus = ClientStatus1.GetClientStatus(frmMain.sc1.GetMacAddress()(0), Details, Nothing, Nothing, Client_ID)
+        frmMain.prClientId = Client_ID
+    End Sub
+
+    Private Sub btnPassword_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPassword.Click
+        txtPass.Visible = Not txtPass.Visible
+        btnSavePassword.Visible = txtPass.Visible
+    End Sub
+
+    Private Sub btnSavePassword_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSavePassword.Click
+        ' The password the user typed is kept and checked; Password_Is_True follows the check.
+        Save_Password_On_Registry(txtPass.Text)
+        Check_Password(txtPass.Text)
+        txtPass.Visible = False
+        btnSavePassword.Visible = False
+    End Sub
+
+    Private Sub txtPass_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtPass.KeyDown
+        If e.KeyCode = Keys.Enter Then btnSavePassword_Click(sender, e)
+    End Sub
+
+    Private Sub btnSendFeedback_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSendFeedback.Click
+        ' The letter goes to the address the About page shows; once sent, the box is emptied.
+        Try
+            Dim myBravozaWS As New Bravoza.WS
+            If myBravozaWS.SendContactUsMail(txtMailAddress.Text, lnkMail.Text, Prog_Kind & " - " & SelectValue("משוב", 0), txtFeedback.Text) Then txtFeedback.Text = "" Else Beep()
+        Catch ex As Exception
+            MsgBox(ex.Message, , "btnSendFeedback")
+        End Try
+    End Sub
+
+    Private Sub lnkUpdate_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkUpdate.LinkClicked
+        ' Newer files in Downloads\ show the new-version icon; its balloon offers the download.
+        DownloadNewFiles()
+        If Check_if_files_are_newer() Then
+            With frmMain.ucMain1.ucMonthlyCal1.ntfINewVersion
+                .Visible = True
+                .ShowBalloonTip(10000)
+            End With
+        End If
+    End Sub
+
+    Private Sub btnProspect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnProspect.Click, pctCleverSign.Click, pctCleverSignLogo.Click
+        ' The product's site, as the About page links it.
+        lnkWebsite_LinkClicked(sender, Nothing)
+    End Sub
+
+    Private Sub tsbHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbHelp.Click
+        ' Help is the About page with the support contacts.
+        rbnAbout.Checked = True
+    End Sub
+
+    Private Sub btnTeamViewer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTeamViewer.Click
+        ' Remote support runs TeamViewer's QuickSupport from the program's folder.
+        Try
+            Process.Start(MainPath & "TeamViewerQS.exe")
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    Private Sub btnInstallFonts_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnInstallFonts.Click
+        ' Opens the program's Fonts folder (the Arabic "Sakkal majalla") for installing.
+        Try
+            Process.Start(MainPath & "Fonts\")
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    Private Sub btnShowDrives_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnShowDrives.Click
+        MsgBox(Join(IO.Directory.GetLogicalDrives(), vbCrLf))
+    End Sub
 
 End Class

@@ -182,7 +182,7 @@ Public Module modEvents
         Dim DrView As DataRowView
         If DvEvents Is Nothing Then Return -1
 
-        DayOfWeekStr = ModHebDate.CnvrtHolodaysToDayOfWeek(ModCivilDate.CivilDateToJD(selCivilDate, TP.nTimeZone), TP)
+        DayOfWeekStr = ModHebDate.Chag_Shabat_By_CivilDate(ModCivilDate.CivilDateToJD(selCivilDate, TP.nTimeZone), TP)
 
         JewDate = ModHebDate.CivilDateToHebrew_Date(selCivilDate, TP.nTimeZone)
 
@@ -553,6 +553,47 @@ Public Module modEvents
 
         Return dr
     End Function
+
+#Region "Emergency Sounds"
+    ''' <summary>
+    ''' The emergency messages of ucEmergency. FileName must stay column 1: the grid reads it by
+    ''' that index.
+    ''' </summary>
+    Public dtEmergencySounds As DataTable
+    Public dvEmergencySounds As DataView
+
+    ''' <summary>
+    ''' A missing or empty file is created as an empty table.
+    ''' </summary>
+    Public Sub OpenEmergencySoundsFile(ByVal FileName As String)
+        Dim DT As DataTable = Nothing
+        OpenSimpleDataTable(FileName, DT)
+        If DT Is Nothing Then
+            DT = New DataTable("EmergencySounds")
+            DT.Columns.Add("ID", GetType(Int16))
+            DT.Columns.Add("FileName", GetType(String))
+            DT.Columns.Add("AlarmName", GetType(String))
+            DT.Columns.Add("Loop_Count", GetType(Int16))
+            IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(FileName))
+            SaveSimpleDataTable(FileName, DT)
+        End If
+        dtEmergencySounds = DT
+        dvEmergencySounds = DT.DefaultView
+    End Sub
+
+    ''' <summary>
+    ''' An emergency row with no file and ucEmergency's default of 5 repeats. The row is not added
+    ''' to DT.
+    ''' </summary>
+    Public Function NewDataRowEvent(ByVal DT As DataTable, ByVal ID As Short) As DataRow
+        Dim dr As DataRow = DT.NewRow
+        dr("ID") = ID
+        dr("FileName") = ""
+        dr("AlarmName") = ""
+        dr("Loop_Count") = 5
+        Return dr
+    End Function
+#End Region
 
     ''' <summary>
     ''' These are the same defaults as NewDataRowEvent, applied to an existing row, and the two

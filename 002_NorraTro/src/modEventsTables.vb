@@ -88,7 +88,7 @@ Module modEventsTables
 
     Public Sub RefreshDtEventsTables(ByVal Hyear As Int16)
         Try
-            Dim FilesNames() As String = IO.Directory.GetFiles(MainPath & PathEventsTables, "*.events")
+            Dim FilesNames() As String = IO.Directory.GetFiles(MainPath & PathEventsTables, "*.Events")
 
             If DtEventsTables IsNot Nothing Then DtEventsTables.Clear()
             ' IDs are consecutive over files that loaded; a rejected file uses no ID.

@@ -34,9 +34,8 @@ Module modHolidaysNew
             .Item(Holi_Year) = Now.Year
             .Item(Holi_Month) = Now.Month
             .Item(Holi_Day) = Now.Day
-            ' Same day count the lookups compare against, derived from ticks rather than from
-            ' Year/Month/Day.
-            .Item(Holi_Days) = TicksToDays(Now.Ticks)
+            ' Same day count the lookups compare against: whole days up to today's midnight.
+            .Item(Holi_Days) = TicksToDays(Now.Date.Ticks)
             .Item(Holi_DaysDuration) = 1
             .Item(Holi_StartStr) = FormatDateTime(Now, DateFormat.ShortDate)
             .Item(Holi_EndStr) = FormatDateTime(Now, DateFormat.ShortDate)
@@ -57,6 +56,11 @@ Module modHolidaysNew
     ''' clearing HolidaysFileChanged.
     ''' </summary>
     Public Sub OpenHolidaysNewTable(ByVal FileName As String)
+        ' On first start the file is created empty, as a new table is (frmHolidays.tsbNew).
+        If Not FileExist(FileName) Then
+            IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(FileName))
+            SaveSimpleDataTable(FileName, CreateNewHolidaysNewTable("Holidays"))
+        End If
         Try
             dtHolidaysNew = ImportSimpleDataTable(FileName)
             If dtHolidaysNew Is Nothing Then Exit Sub

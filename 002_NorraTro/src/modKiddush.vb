@@ -1138,7 +1138,7 @@ SightMoonNotV1:
         DT67.Rows(0)(2) = "תאריך לועזי" : DT67.Rows(0)(3) = Ldate(UTvision, TP.nTimeZone, TP.nSummer, "dd/mmm/yyyy")
 
         DT67.Rows.Add()
-        DT67.Rows(1)(0) = "יום בשבוע" : DT67.Rows(1)(1) = "יום " & WeekDayNameLang(NjdToDay(UTvision, TP), 1)
+        DT67.Rows(1)(0) = "יום בשבוע" : DT67.Rows(1)(1) = "יום " & WeekDayNameLang(JdToDay(UTvision, TP.nTimeZone + TP.nSummer), 1)
         DT67.Rows(1)(2) = "זווית אופק-מילקה" : DT67.Rows(1)(3) = Format(Moon_Sun_Longitude1, "###.00")
 
         DT67.Rows.Add()

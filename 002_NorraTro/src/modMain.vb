@@ -55,6 +55,93 @@ Module modMain
 
 #End Region
 
+#Region "Audio Sources and Devices"
+
+    ''' <summary>
+    ''' Row n (ID n) is the source of AudioState n: Name, Volume (0 to 100) and the columns "0" to
+    ''' "5", one per area named in pSettings.Areas_Names. dvAudioSourcesEnable keeps the ID order.
+    ''' </summary>
+    Public dtAudioSources As DataTable
+    Public dvAudioSourcesEnable As DataView
+
+    Friend Selected_Device_Is_Enable As Boolean
+    ''' <summary>
+    ''' BASS output devices from device 1 on (device 0 is "No sound"): entry i is BASS device i + 1,
+    ''' the index cBassPlayer.prAudioDeviceIndex takes.
+    ''' </summary>
+    Public AudioDeviceArr() As String
+    Public AudioDeviceEnable() As Boolean
+    Public AudioDeviceEnableCount As Integer
+
+    ''' <summary>
+    ''' A missing or empty file is created with the six sources at volume 100 in every area.
+    ''' </summary>
+    Public Sub OpenAudioSourcesFile(ByVal FileName As String)
+        Dim DT As DataTable = Nothing
+        OpenSimpleDataTable(FileName, DT)
+        If DT Is Nothing Then
+            DT = New DataTable("AudioSources")
+            DT.Columns.Add("ID", GetType(Int16))
+            DT.Columns.Add("Name", GetType(String))
+            DT.Columns.Add("Volume", GetType(Int32))
+            For i As Short = 0 To 5
+                DT.Columns.Add(i.ToString, GetType(Boolean))
+            Next
+            For Each Name As String In {"צלצול", "מיקרופון", "חירום", "צלצול ידני", "נגן מוסיקה", "התרעות"}
+                DT.Rows.Add(DT.Rows.Count, Name, 100, True, True, True, True, True, True)
+            Next
+            IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(FileName))
+            SaveAudioSourcesFile(FileName, DT)
+        End If
+        dtAudioSources = DT
+        dvAudioSourcesEnable = New DataView(dtAudioSources, "", "ID", DataViewRowState.CurrentRows)
+    End Sub
+
+    Public Sub SaveAudioSourcesFile(ByVal FileName As String, ByVal dt As DataTable)
+        SaveSimpleDataTable(FileName, dt)
+    End Sub
+
+    ''' <summary>
+    ''' With no device chosen yet, the system's default device becomes the chosen one.
+    ''' </summary>
+    Public Sub Update_Audio_Devices()
+        Dim info As New Un4seen.Bass.BASS_DEVICEINFO()
+        Dim Count As Integer = Un4seen.Bass.Bass.BASS_GetDeviceCount() - 1
+        ReDim AudioDeviceArr(Count - 1)
+        ReDim AudioDeviceEnable(Count - 1)
+        AudioDeviceEnableCount = 0
+        For i As Integer = 0 To Count - 1
+            If Un4seen.Bass.Bass.BASS_GetDeviceInfo(i + 1, info) Then
+                AudioDeviceArr(i) = info.name
+                AudioDeviceEnable(i) = info.IsEnabled
+                If info.IsEnabled Then AudioDeviceEnableCount += 1
+                If info.IsDefault And pSettings.AudioDeviceName = "" Then pSettings.AudioDeviceName = info.name
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Refreshes the device list and tells whether Name is an enabled device. When it is not and
+    ''' ShowAlarm is set, a message says so.
+    ''' </summary>
+    Public Function Audio_Device_Exist(ByVal Name As String, ByVal ShowAlarm As Boolean) As Boolean
+        Update_Audio_Devices()
+        Dim i As Integer = GetAudioIndexByName(Name)
+        Audio_Device_Exist = i >= 0 AndAlso AudioDeviceEnable(i)
+        If ShowAlarm And Not Audio_Device_Exist Then
+            showMsg(cDictionary.SelectValue("אין התקני שמע זמינים", pSettings.InterfaceLanguage), pSettings.InterfaceLanguage, Name)
+        End If
+    End Function
+
+    ''' <summary>
+    ''' The index of Name in AudioDeviceArr, or -1.
+    ''' </summary>
+    Public Function GetAudioIndexByName(ByVal Name As String) As Integer
+        Return Array.IndexOf(AudioDeviceArr, Name)
+    End Function
+
+#End Region
+
 #Region "General Data - CountryTypes"
 
     Public Function GetlblInformationText(ByVal InterfaceLanguage As Byte) As String

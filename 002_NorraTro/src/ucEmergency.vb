@@ -99,7 +99,7 @@ Public Class ucEmergency
 
     Private Sub tsbAddEvent_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbAddEvent.Click
         Dim RowIndex As Short = dtEmergencySounds.Rows.Count
-        Dim R1 As DataRow = NewDataRowEvent(dtEmergencySounds, RowIndex)
+        Dim R1 As DataRow = modEvents.NewDataRowEvent(dtEmergencySounds, RowIndex)
         R1("AlarmName") = "New_" & RowIndex.ToString
         ' AcceptChanges marks the new row as unchanged before the view is rebuilt. The name "New_"
         ' plus the row count is only a placeholder until the dialog renames it.
@@ -192,7 +192,7 @@ Public Class ucEmergency
     Friend Sub PlayAlarm(ByVal selIndex As Short)
         'stop other mode
         frmMain.LastFrmMainState = frmMain.conState
-        frmMain.conState = States.EmergencyState
+        frmMain.conState = State_Emergency
         PlayPause = True ' Play the sound
         LoopCounter = 0
         Play_Emergency_Sound(selIndex)
@@ -277,7 +277,7 @@ Public Class ucEmergency
                                     FadeInFlag = False
                                     ' The volume comes from the Emergency audio-source row and is
                                     ' cast to Byte, so it must fit in 0 to 255.
-                                    .Play_Playlist(New String() {FullFileName}, CType(dvAudioSourcesEnable(AudioSources.Emergency)("Volume"), Byte), FadeInFlag)
+                                    .Play_Playlist(New String() {FullFileName}, CType(dvAudioSourcesEnable(AudioState_EmergencySound)("Volume"), Byte), FadeInFlag)
                                     dur = .getDuration()
                                     ' Fires 100 ms after the clip ends so the next play does not
                                     ' cut it short. For example, a 3.2 s clip gives 3300 ms.
@@ -297,7 +297,7 @@ Public Class ucEmergency
                         End Try
 
                     Else
-                        frmMain.conAudioState = AudioStates.Stop
+                        frmMain.conAudioState = AudioState_Bell
                         StopPlay()
                     End If
 

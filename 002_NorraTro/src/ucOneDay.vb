@@ -312,7 +312,7 @@ Partial Public Class ucOneDay
             bIsChagOrShabat = True
         Else
             sDescription = HebDayName(HebDate, Day, IsChool(myPlace), "אשכנז", conDayNameProperties)
-            bIsChagOrShabat = Hag(HebDate.Year, HebDate.Month, HebDate.Day, IsChool(myPlace)) = "חג"
+            bIsChagOrShabat = Chag(HebDate.Year, HebDate.Month, HebDate.Day, IsChool(myPlace)) = "חג"
         End If
 
         ' A non-blank description gets a trailing line break.

@@ -82,7 +82,7 @@ Public Class ClientStatusRequest
                 RaiseEvent Clients_List_Downloaded(False)
             Else
                 If UpdateDataTable(Ene_Str) Then
-                    SaveUnicodeTextFile(myLocalFilename, Ene_Str)
+                    SaveUnicodeTextFile(myMainPath & myLocalFilename, Ene_Str)
                     myClientsListDownloaded = True
                     RaiseEvent Clients_List_Downloaded(True)
                     myInternetConnction = True

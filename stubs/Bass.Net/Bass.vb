@@ -21,7 +21,6 @@ Namespace Un4seen.Bass
     End Enum
 
     Public Enum BASSFlag
-        BASS_DEFAULT = 0
         BASS_SAMPLE_LOOP = 4
         BASS_SAMPLE_FLOAT = 256
     End Enum
@@ -45,11 +44,9 @@ Namespace Un4seen.Bass
 
     ' Flags of an input: the on/off state in the low bits, the input's type in the top byte.
     Public Enum BASSInput
-        BASS_INPUT_NONE = 0
         BASS_INPUT_OFF = &H10000
         BASS_INPUT_ON = &H20000
         BASS_INPUT_TYPE_MASK = &HFF000000
-        BASS_INPUT_TYPE_UNDEF = 0
         BASS_INPUT_TYPE_DIGITAL = &H1000000
         BASS_INPUT_TYPE_LINE = &H2000000
         BASS_INPUT_TYPE_MIC = &H3000000
