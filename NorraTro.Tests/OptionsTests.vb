@@ -4,12 +4,6 @@ Imports NorraTro
 ' The Options dialog after the program's start, each job through its own control.
 Public Class OptionsTests
 
-    Private Shared ReadOnly Property Main As frmMain
-        Get
-            Return Global.NorraTro.My.MyProject.Forms.frmMain
-        End Get
-    End Property
-
     Private Shared Function OpenOptions() As frmOptions
         TestStart.EnsureStarted()
         ' Closing saves GeneralData\AudioSources.dat, whatever folder MainPath is now.
@@ -22,6 +16,7 @@ Public Class OptionsTests
     <Fact>
     Public Sub ArabicAndEnglishRelabelTheDialogAndTheProgram()
         Dim Frm As frmOptions = OpenOptions()
+        Dim Main As frmMain = TestStart.EnsureStarted()
         Frm.rbnArabic.Checked = True
         Assert.Equal(CByte(2), Main.ConInterfaceLanguage)
         Assert.Equal(cDictionary.SelectValue("סגור", 2), Frm.BtnOK.Text)

@@ -54,6 +54,7 @@ Partial Class frmMain
         '
         Me.tsbSimulation.Name = "tsbSimulation"
         Me.tsbSimulation.Text = "סימולציה"
+        Me.tsbSimulation.Visible = False
         '
         'tsbRealTime
         '

@@ -18,7 +18,7 @@ Public Class frmMain
     Public Sub New()
         ' Paths, dictionary, settings and the date engine come first: the controls built by
         ' InitializeComponent read them.
-        MainPath = My.Application.Info.DirectoryPath & "\"
+        MainPath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c, "/"c) & "\"
         MainMediaPath = Read_Media_Path()
         cDictionary.InsertDictionary()
         pSettings.LoadSettings(MainPath & "Setting.txt")
@@ -54,6 +54,7 @@ Public Class frmMain
             .prShowCalendar = pSettings.ShowCalendar
             conIsJewish = pSettings.Is_Jewish
             tsbRestart.Visible = pSettings.ShowRestartBtn
+            .Selected_Device_Is_Enable_Tick_Sub()
             With Now
                 ucMain1.conCivilDate = CivilDate(.Year, .Month, .Day, .TimeOfDay.TotalHours)
             End With
@@ -73,7 +74,7 @@ Public Class frmMain
     ''' The list can be read only with the vendor's key, which is not part of the program, so
     ''' without it the answer is "Status_No_File".
     ''' </summary>
-    Private Sub Clients_List_Downloaded_Sub(ByVal OK As Boolean)
+    Friend Sub Clients_List_Downloaded_Sub(ByVal OK As Boolean)
         Dim Details As String = "", Client_ID As String = ""
         Dim File_Expiration_date, Client_Expiration_date As Date
         conInternetConnection = ClientStatus1.prInternetConnction

@@ -450,8 +450,8 @@ Partial Public Class frmOptions
         End If
 
 
-        ' Rows 3 and 4 of dvAudioSourcesEnable hold the manual bell and music folder volumes. NumericUpDown throws if the
-        ' value is outside its Minimum..Maximum.
+        ' Rows 3 and 4 of dvAudioSourcesEnable hold the manual bell and music folder volumes.
+        ' NumericUpDown throws if the value is outside its Minimum..Maximum.
         nudMauelBellVolume.Value = dvAudioSourcesEnable.Item(3)("Volume")
         nudMusicDir.Value = dvAudioSourcesEnable.Item(4)("Volume")
 
@@ -699,9 +699,7 @@ Partial Public Class frmOptions
         ' ClientStatus1 reads its list from prMainPath & prLocalFilename.
         IO.File.Copy(ofd.FileName, ClientStatus1.prMainPath & "cl_lst.ttt", True)
         ClientStatus1.prLocalFilename = "cl_lst.ttt"
-        Dim Details As String = "", Client_ID As String = frmMain.prClientId
-        frmMain.conClientStatus = ClientStatus1.GetClientStatus(frmMain.sc1.GetMacAddress()(0), Details, Nothing, Nothing, Client_ID)
-        frmMain.prClientId = Client_ID
+        frmMain.Clients_List_Downloaded_Sub(True)
     End Sub
 
     Private Sub btnPassword_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPassword.Click
