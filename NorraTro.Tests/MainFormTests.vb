@@ -1,6 +1,7 @@
 Imports System.Windows.Forms
 Imports NorraTro
 
+<Collection("Program")>
 Public Class MainFormTests
 
     <Fact>
@@ -8,7 +9,7 @@ Public Class MainFormTests
         Dim Main As frmMain = TestStart.EnsureStarted()
         Assert.Equal(2, Main.conState)
         Assert.True(Main.ucMain1.ucMonthlyCal1.chkTimer.Checked)
-        Assert.Equal(MainPath & PathEventsTables & "Everyday.Events", Main.ucMain1.ucEvents1.prFileName)
+        Assert.Equal(TestStart.ProgramFolder & PathEventsTables & "Everyday.Events", Main.ucMain1.ucEvents1.prFileName)
         Assert.Equal(0, Main.ucMain1.ucAllTables1.conSelRowIndex)
         ' The clock's next ticks ring the event.
         Dim Until As Date = Now.AddSeconds(3)

@@ -2,6 +2,7 @@ Imports System.Windows.Forms
 Imports NorraTro
 
 ' The Options dialog after the program's start, each job through its own control.
+<Collection("Program")>
 Public Class OptionsTests
 
     Private Shared Function OpenOptions() As frmOptions

@@ -8,7 +8,6 @@ Friend Module TestStart
     ' A civil table for the whole year whose one event rings now, written before the start into
     ' the program's tables folder with the program's own table and event rows.
     Private Sub WriteTodaysTable()
-        MainPath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c, "/"c) & "\"
         Directory.CreateDirectory(MainPath & PathEventsTables)
         RefreshDtEventsTables(5787)
         Dim Table As DataRow = modEventsTables.NewDataRowEvent("Everyday", "Civil")
@@ -26,7 +25,11 @@ Friend Module TestStart
         pSettings.SaveSettings(MainPath & "Setting.txt")
     End Sub
 
+    ' Other tests point MainPath elsewhere; the running program reads it from its own folder.
+    Friend ReadOnly ProgramFolder As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c, "/"c) & "\"
+
     Friend Function EnsureStarted() As frmMain
+        MainPath = ProgramFolder
         If Not Started Then
             Started = True
             ' Behind the date engine's licence as the tests may be (NOTES §3): the year table is

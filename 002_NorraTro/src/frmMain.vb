@@ -171,7 +171,7 @@ Public Class frmMain
     ''' <summary>
     ''' While an alert names the chosen locality or its area, the siren plays instead of the bells.
     ''' </summary>
-    Private Sub tmrCheckSiren_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tmrCheckSiren.Tick
+    Friend Sub tmrCheckSiren_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tmrCheckSiren.Tick
         If conCheckWebState = CheckWeb_None Or pSettings.AlarmYishuv = "" Then Exit Sub
         Dim Feed As String = GetTextFromUrl(If(conCheckWebState = CheckWeb_Test, pSettings.AlarmTestAddress, OrefAlertsAddress))
         Dim Area As String = pSettings.AlarmYishuv

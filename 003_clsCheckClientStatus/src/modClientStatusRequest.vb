@@ -166,7 +166,8 @@ Public Module modClientStatusRequest
             str = res.GetResponseStream()
             text = New StreamReader(str)
 
-            Return text.ReadToEnd()
+            GetTextFromUrl = text.ReadToEnd()
+            res.Close()
 
         Catch ex As Exception
 
