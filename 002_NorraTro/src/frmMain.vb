@@ -46,6 +46,8 @@ Public Class frmMain
         Clients_List_Downloaded_Sub(False)
 
         With ucMain1
+            ' The calendar fills its month only once it counts as loaded.
+            .ucMonthlyCal1.AfterLoad = True
             .conPlace = myLocation
             ConInterfaceLanguage = pSettings.InterfaceLanguage
             .conBackColor = All_BackColor
