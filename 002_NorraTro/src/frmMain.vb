@@ -23,6 +23,7 @@ Public Class frmMain
         cDictionary.InsertDictionary()
         pSettings.LoadSettings(MainPath & "Setting.txt")
         Gate1 = New Gate(pss)
+        IO.Directory.CreateDirectory(MainPath & DirNameGeneralData)
         OpenProtocolFile(MainPath & DirNameGeneralData & ProtocolFileName)
         OpenHolidaysNewTable(MainPath & "Holidays\" & pSettings.HolidaysFilename)
         OpenEmergencySoundsFile(MainPath & "Emergency Sounds\EmergencySounds.txt")
@@ -30,7 +31,11 @@ Public Class frmMain
         Update_Audio_Devices()
         myLocation = PlaceDataByNumber(0)
 
+        ' ucMain's New sets its calendar to Hebrew, which writes pSettings.sel_Calendar_Type; the
+        ' loaded choice is put back for Load to apply.
+        Dim CalendarType As String = pSettings.sel_Calendar_Type
         InitializeComponent()
+        pSettings.sel_Calendar_Type = CalendarType
     End Sub
 
     Private Sub frmMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -46,8 +51,10 @@ Public Class frmMain
         Clients_List_Downloaded_Sub(False)
 
         With ucMain1
-            ' The calendar fills its month only once it counts as loaded.
+            ' The calendar fills its month only once it counts as loaded, and from a date: the place
+            ' refreshes it, and the civil month of an unset date throws.
             .ucMonthlyCal1.AfterLoad = True
+            .ucMonthlyCal1.conCivilDate = CivilDate(Now.Year, Now.Month, Now.Day, Now.TimeOfDay.TotalHours)
             .conPlace = myLocation
             ConInterfaceLanguage = pSettings.InterfaceLanguage
             .conBackColor = All_BackColor
@@ -107,6 +114,7 @@ Public Class frmMain
             myInterfaceLanguage = Value
             pSettings.InterfaceLanguage = Value
             ucMain1.conInterfaceLanguage = Value
+            ucMain1.conRightToLeft = If(Value = 0, A_LeftToRight, A_RightToLeft)
             If Value = 0 Then Me.RightToLeft = RightToLeft.No Else Me.RightToLeft = RightToLeft.Yes
             tsbEdit.Text = SelectValue("עריכה", Value)
             tsbSimulation.Text = SelectValue("סימולציה", Value)
