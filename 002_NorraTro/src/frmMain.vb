@@ -14,6 +14,8 @@ Public Class frmMain
     Friend prClientId As String = ""
     Friend sc1 As New cSerialCode
     Private Gate1 As Gate
+    ' The captions of the states 0 to 3, on the toolbar and in the title.
+    Private ReadOnly StateKeys() As String = {"עריכה", "סימולציה", "זמן אמת", "חירום"}
 
     Public Sub New()
         ' Paths, dictionary, settings and the date engine come first: the controls built by
@@ -39,10 +41,9 @@ Public Class frmMain
     End Sub
 
     Private Sub frmMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Dim Today As CSS.Civil_Date = CivilDate(Now.Year, Now.Month, Now.Day, Now.TimeOfDay.TotalHours)
         IO.Directory.CreateDirectory(MainPath & PathEventsTables)
-        With Now
-            RefreshDtEventsTables(CivilDateToHebrew_Date(CivilDate(.Year, .Month, .Day, .TimeOfDay.TotalHours), myLocation.nTimeZone).Year)
-        End With
+        RefreshDtEventsTables(CivilDateToHebrew_Date(Today, myLocation.nTimeZone).Year)
 
         ClientStatus1 = New ClientStatusRequest
         ClientStatus1.prMainPath = MainPath & DirNameGeneralData
@@ -54,7 +55,7 @@ Public Class frmMain
             ' The calendar fills its month only once it counts as loaded, and from a date: the place
             ' refreshes it, and the civil month of an unset date throws.
             .ucMonthlyCal1.AfterLoad = True
-            .ucMonthlyCal1.conCivilDate = CivilDate(Now.Year, Now.Month, Now.Day, Now.TimeOfDay.TotalHours)
+            .ucMonthlyCal1.conCivilDate = Today
             .conPlace = myLocation
             ConInterfaceLanguage = pSettings.InterfaceLanguage
             .conBackColor = All_BackColor
@@ -64,9 +65,7 @@ Public Class frmMain
             conIsJewish = pSettings.Is_Jewish
             tsbRestart.Visible = pSettings.ShowRestartBtn
             .Selected_Device_Is_Enable_Tick_Sub()
-            With Now
-                ucMain1.conCivilDate = CivilDate(.Year, .Month, .Day, .TimeOfDay.TotalHours)
-            End With
+            .conCivilDate = Today
             .AfterLoad = True
         End With
         conState = 2
@@ -116,10 +115,10 @@ Public Class frmMain
             ucMain1.conInterfaceLanguage = Value
             ucMain1.conRightToLeft = If(Value = 0, A_LeftToRight, A_RightToLeft)
             If Value = 0 Then Me.RightToLeft = RightToLeft.No Else Me.RightToLeft = RightToLeft.Yes
-            tsbEdit.Text = SelectValue("עריכה", Value)
-            tsbSimulation.Text = SelectValue("סימולציה", Value)
-            tsbRealTime.Text = SelectValue("זמן אמת", Value)
-            tsbEmergency.Text = SelectValue("חירום", Value)
+            tsbEdit.Text = SelectValue(StateKeys(0), Value)
+            tsbSimulation.Text = SelectValue(StateKeys(1), Value)
+            tsbRealTime.Text = SelectValue(StateKeys(2), Value)
+            tsbEmergency.Text = SelectValue(StateKeys(3), Value)
             tsbHolidays.Text = SelectValue("רשימת החופשות", Value)
             tsbOptions.Text = SelectValue("אפשרויות", Value)
             tsbRestart.Text = SelectValue("אתחול", Value)
@@ -204,7 +203,6 @@ Public Class frmMain
     ''' status.
     ''' </summary>
     Public Sub SetMeText(ByVal Lang As Byte)
-        Dim StateKeys() As String = {"עריכה", "סימולציה", "זמן אמת", "חירום"}
         Me.Text = "NorraTro - " & SelectValue(StateKeys(myState Mod 4), Lang) & " - " & GetlblInformationText(Lang) &
             " - " & pSettings.AudioDeviceName & " - " & myClientStatus
     End Sub

@@ -6,6 +6,13 @@ Module modEventsTables
 
     Public Const PathEventsTables As String = "EventsTables\"
 
+    ''' <summary>
+    ''' As ucMain builds it: "Weekday" gives MainPath &amp; "EventsTables\Weekday.Events".
+    ''' </summary>
+    Friend Function EventsTableFileName(ByVal TableName As String) As String
+        Return MainPath & PathEventsTables & TableName & ".Events"
+    End Function
+
     Public Const Et_name As String = "Name"
     Public Const Et_DayStart As String = "DayStart"
     Public Const Et_DayEnd As String = "DayEnd"

@@ -195,6 +195,18 @@ Module modMain
         Next
     End Sub
 
+    ''' <summary>
+    ''' Lays a control and its tool strip out as ucMain does for languages 0 to 2: Hebrew and Arabic
+    ''' right to left, Arabic in its own font. Any other value changes nothing.
+    ''' </summary>
+    Friend Sub SetLanguageLayout(ByVal UC As UserControl, ByVal ts As ToolStrip, ByVal Lang As Byte)
+        If Lang > 2 Then Exit Sub
+        Dim FontName As String = If(Lang = 2, "Sakkal majalla", "Arial")
+        UC.RightToLeft = If(Lang = 0, RightToLeft.No, RightToLeft.Yes)
+        changeFontName(FontName, 1, UC)
+        changeFontName(FontName, 1, ts)
+    End Sub
+
     Friend Sub changeFontName(ByVal selFontName As String, ByVal Enlarge As Single, ByVal UC As UserControl)
         For Each Ctrl As Control In UC.Controls
             Ctrl.Font = New Font(selFontName, Ctrl.Font.Size * Enlarge)

@@ -18,20 +18,7 @@ Public Class ucEvents
     Public WriteOnly Property conInterfaceLanguage() As Byte
         Set(ByVal value As Byte)
             InterfaceLanguage = value
-            Select Case InterfaceLanguage
-                Case 1
-                    Me.RightToLeft = Windows.Forms.RightToLeft.Yes
-                    changeFontName("Arial", 1, Me)
-                    changeFontName("Arial", 1, tsEvents)
-                Case 2
-                    Me.RightToLeft = Windows.Forms.RightToLeft.Yes
-                    changeFontName("Sakkal majalla", 1, Me)
-                    changeFontName("Sakkal majalla", 1, tsEvents)
-                Case 0
-                    Me.RightToLeft = Windows.Forms.RightToLeft.No
-                    changeFontName("Arial", 1, Me)
-                    changeFontName("Arial", 1, tsEvents)
-            End Select
+            SetLanguageLayout(Me, tsEvents, InterfaceLanguage)
             tsbAddEvent.Text = cDictionary.SelectValue("הוסף", InterfaceLanguage)
             tsbEditEvent.Text = cDictionary.SelectValue("ערוך", InterfaceLanguage)
             tsbEditEvent.ToolTipText = cDictionary.SelectValue("ערוך אירוע", InterfaceLanguage)
@@ -153,7 +140,7 @@ Public Class ucEvents
     ''' </summary>
     Public Sub Save_Events_Table(ByVal FileName As String, ByVal Dt As DataTable)
         For Each Row As DataRow In DtEventsTables.Rows
-            If FileName = MainPath & PathEventsTables & Row(Et_name).ToString & ".Events" Then Dt.TableName = ConvertRowToTableName(Row)
+            If FileName = EventsTableFileName(Row(Et_name).ToString) Then Dt.TableName = ConvertRowToTableName(Row)
         Next
         ModFiles.SaveSimpleDataTable(FileName, Dt)
         Dt.AcceptChanges()

@@ -24,20 +24,7 @@ Public Class ucTables
     Public WriteOnly Property conInterfaceLanguage() As Byte
         Set(ByVal value As Byte)
             InterfaceLanguage = value
-            Select Case InterfaceLanguage
-                Case 1
-                    Me.RightToLeft = Windows.Forms.RightToLeft.Yes
-                    changeFontName("Arial", 1, Me)
-                    changeFontName("Arial", 1, tsTables)
-                Case 2
-                    Me.RightToLeft = Windows.Forms.RightToLeft.Yes
-                    changeFontName("Sakkal majalla", 1, Me)
-                    changeFontName("Sakkal majalla", 1, tsTables)
-                Case 0
-                    Me.RightToLeft = Windows.Forms.RightToLeft.No
-                    changeFontName("Arial", 1, Me)
-                    changeFontName("Arial", 1, tsTables)
-            End Select
+            SetLanguageLayout(Me, tsTables, InterfaceLanguage)
             tsbNew.Text = cDictionary.SelectValue("חדש", InterfaceLanguage)
             tsbImport.Text = cDictionary.SelectValue("טען", InterfaceLanguage)
             tsbSave.Text = cDictionary.SelectValue("שמור", InterfaceLanguage)
@@ -126,13 +113,6 @@ Public Class ucTables
     End Sub
 
     ''' <summary>
-    ''' As ucMain builds it: "Weekday" gives MainPath &amp; "EventsTables\Weekday.Events".
-    ''' </summary>
-    Private Function TableFileName(ByVal TableName As String) As String
-        Return MainPath & PathEventsTables & TableName & ".Events"
-    End Function
-
-    ''' <summary>
     ''' The year only orders the Hebrew tables (Adar in a leap year), so today's year at the
     ''' program's default place serves.
     ''' </summary>
@@ -142,7 +122,7 @@ Public Class ucTables
 
     Private Sub SelectTable(ByVal RowIndex As Short)
         conSelRowIndex = RowIndex
-        RaiseEvent Table_Changed(TableFileName(DvEventsTables(RowIndex)(Et_name).ToString))
+        RaiseEvent Table_Changed(EventsTableFileName(DvEventsTables(RowIndex)(Et_name).ToString))
     End Sub
 
     ''' <summary>
@@ -181,7 +161,7 @@ Public Class ucTables
     ''' chooses it.
     ''' </summary>
     Friend Sub NewTable(ByVal TableName As String)
-        Dim FileName As String = TableFileName(TableName)
+        Dim FileName As String = EventsTableFileName(TableName)
         If FileExist(FileName) Then
             If InterfaceLanguage = 1 Then
                 MsgBox("הטבלה כבר קיימת!", MsgBoxStyle.MsgBoxRight + MsgBoxStyle.MsgBoxRtlReading, TableName)
@@ -226,7 +206,7 @@ Public Class ucTables
         Row(Et_Enable) = chkEnable.Checked
         Row(Et_Period_String) = GetPeriodString(Row)
 
-        Dim FileName As String = TableFileName(Row(Et_name).ToString)
+        Dim FileName As String = EventsTableFileName(Row(Et_name).ToString)
         ' Open_Events_Table clears the events editor's changed flag; its edits are still unsaved.
         Dim EventsChanged As Boolean = myFileChanged
         Dim Dt As DataTable = Open_Events_Table(FileName)
