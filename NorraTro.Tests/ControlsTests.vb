@@ -13,20 +13,6 @@ Public Class ControlsTests
         HolidaysFileChanged = False
     End Sub
 
-    Private Shared Sub AnswerDialog(Of T As Form)(ByVal Answer As Action(Of T))
-        Dim Tm As New Timer With {.Interval = 100}
-        AddHandler Tm.Tick, Sub()
-                                For Each F As Form In Application.OpenForms
-                                    If TypeOf F Is T AndAlso F.Visible Then
-                                        Tm.Stop()
-                                        Answer(DirectCast(F, T))
-                                        Exit For
-                                    End If
-                                Next
-                            End Sub
-        Tm.Start()
-    End Sub
-
     Private Shared Sub Setup()
         MainPath = Path.Combine(Path.GetTempPath(), "ctl_" & Guid.NewGuid.ToString("N")) & "\"
         Directory.CreateDirectory(MainPath & "EventsTables")
@@ -78,6 +64,19 @@ Public Class ControlsTests
         Assert.True(Events.prFileChanged)
         ' Rows follow the start time: the default event at 08:00, then the new one.
         Assert.Equal("Break", Events.dgEvents("EventText", 1).Value)
+        ' A name cell still being edited when the dialog moves its event before the other one (the
+        ' grid is editable in the edit state, as ucMain makes it).
+        Events.dgEvents.ReadOnly = False
+        Events.dgEvents.CurrentCell = Events.dgEvents("EventText", 1)
+        Events.dgEvents.BeginEdit(True)
+        AnswerDialog(Of frmEditEvent)(Sub(D)
+                                          D.dtpStartHour.Value = New Date(2000, 1, 1, 7, 0, 0)
+                                          D.btnOK.PerformClick()
+                                      End Sub)
+        Events.tsbEditEvent.PerformClick()
+        Events.dgEvents.EndEdit()
+        Assert.Equal("Break", Events.dgEvents("EventText", 0).Value)
+        Assert.NotEqual("Break", Events.dgEvents("EventText", 1).Value)
         Events.tsbSave.PerformClick()
         Assert.False(Events.prFileChanged)
         Host.Close()
@@ -93,7 +92,7 @@ Public Class ControlsTests
         Dim Dt As DataTable = Open_Events_Table(FileName)
         Dim Rows() As DataRow = Dt.Select("EventText = 'Break'")
         Assert.Equal(2, Dt.Rows.Count)
-        Assert.Equal(New TimeSpan(10, 15, 0), Rows(0)(Ev_Start))
+        Assert.Equal(New TimeSpan(7, 0, 0), Rows(0)(Ev_Start))
         Assert.Equal("bell.mp3", Rows(0)(Ev_AlarmFileName))
     End Sub
 

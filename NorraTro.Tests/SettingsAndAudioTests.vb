@@ -29,6 +29,11 @@ Public Class SettingsAndAudioTests
         Assert.Equal("a" & vbCrLf & "b", Loaded.Comments)
         ' An empty text comes back empty, not Nothing: the callers call its methods.
         Assert.Equal("", Loaded.AudioDeviceName)
+        ' A file saved by a text editor with LF line ends, as the README has users edit it.
+        File.WriteAllText(MainPath & "Setting.txt", File.ReadAllText(MainPath & "Setting.txt").Replace(vbCrLf, vbLf))
+        Loaded = New cSettings
+        Loaded.LoadSettings(MainPath & "Setting.txt")
+        Assert.Equal(57, Loaded.ProtocolIndex)
     End Sub
 
     <Fact>
@@ -69,6 +74,11 @@ Public Class SettingsAndAudioTests
         Dim FileName As String = MainPath & "Emergency Sounds\EmergencySounds.txt"
         OpenEmergencySoundsFile(FileName)
         Assert.True(File.Exists(FileName))
+        ' Read back from the file it wrote, and saved again, the table keeps its column types.
+        OpenEmergencySoundsFile(FileName)
+        ModFiles.SaveSimpleDataTable(FileName, dtEmergencySounds)
+        OpenEmergencySoundsFile(FileName)
+        Assert.Equal(GetType(Int16), dtEmergencySounds.Columns("Loop_Count").DataType)
         ' As ucEmergency adds a row, fills it from its dialog and saves the table.
         Dim R1 As DataRow = modEvents.NewDataRowEvent(dtEmergencySounds, CShort(dtEmergencySounds.Rows.Count))
         R1("AlarmName") = "Siren"

@@ -4,6 +4,8 @@ Imports NorraTro
 ' Starts the main form once, as My.Application does it: its default instance, shown.
 Friend Module TestStart
     Private Started As Boolean
+    ' Whether the alert feed was polled right after the start, before any test changed it.
+    Friend AlertPollingAtStart As Boolean
 
     ' A civil table for the whole year whose one event rings now, written before the start into
     ' the program's tables folder with the program's own table and event rows.
@@ -20,10 +22,38 @@ Friend Module TestStart
         Events.Rows.Add(R)
         Events.TableName = ConvertRowToTableName(Table)
         ModFiles.SaveSimpleDataTable(MainPath & PathEventsTables & "Everyday.Events", Events)
-        ' The output device as the Options dialog keeps it.
+        ' An emergency message as ucEmergency saves it.
+        Dim Emergency As String = MainPath & "Emergency Sounds\EmergencySounds.txt"
+        Directory.CreateDirectory(MainPath & "Emergency Sounds")
+        File.Delete(Emergency)
+        OpenEmergencySoundsFile(Emergency)
+        Dim E As DataRow = modEvents.NewDataRowEvent(dtEmergencySounds, 0)
+        E("AlarmName") = "Drill" : E("FileName") = "drill.wav"
+        dtEmergencySounds.Rows.Add(E)
+        ModFiles.SaveSimpleDataTable(Emergency, dtEmergencySounds)
+        File.Copy(MainPath & "Media\bell.wav", MainPath & "Emergency Sounds\drill.wav", True)
+        ' The output device and the alert mode as the Options dialog keeps them.
         pSettings.AudioDeviceName = "Silent output"
+        pSettings.CheckWebState = CheckWeb_Test
         pSettings.SaveSettings(MainPath & "Setting.txt")
     End Sub
+
+    ' Answers the next modal dialog of type T from a timer that runs inside its ShowDialog; disposing
+    ' the timer stops the wait.
+    Friend Function AnswerDialog(Of T As Form)(ByVal Answer As Action(Of T)) As Timer
+        Dim Tm As New Timer With {.Interval = 100}
+        AddHandler Tm.Tick, Sub()
+                                For Each F As Form In Application.OpenForms
+                                    If TypeOf F Is T AndAlso F.Visible AndAlso F.Modal Then
+                                        Tm.Stop()
+                                        Answer(DirectCast(F, T))
+                                        Exit For
+                                    End If
+                                Next
+                            End Sub
+        Tm.Start()
+        Return Tm
+    End Function
 
     ' Other tests point MainPath elsewhere; the running program reads it from its own folder.
     Friend ReadOnly ProgramFolder As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c, "/"c) & "\"
@@ -39,6 +69,7 @@ Friend Module TestStart
             WriteTodaysTable()
             NorraTro.My.MyProject.Forms.frmMain.Show()
             Application.DoEvents()
+            AlertPollingAtStart = NorraTro.My.MyProject.Forms.frmMain.tmrCheckSiren.Enabled
         End If
         Return NorraTro.My.MyProject.Forms.frmMain
     End Function

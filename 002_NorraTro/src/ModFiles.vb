@@ -840,6 +840,7 @@ Begin:
             ' FileMode.Create cuts an existing file to zero length before writing.
             Dim F As New FileStream(FileName, FileMode.Create, FileAccess.Write)
             Dim R As New StreamWriter(F)
+            R.NewLine = vbCrLf
             ' WriteLine adds a final CrLf, so readers split off one empty last line. The
             ' short-line checks in the parsers end the row loop on it.
             R.WriteLine(Str)

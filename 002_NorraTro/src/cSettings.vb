@@ -10,6 +10,7 @@ Public Class cSettings
     Public AlarmSoundFileName As String = ""
     Public AlarmTestAddress As String = ""
     Public AlarmYishuv As String = ""
+    Public CheckWebState As String = CheckWeb_None
     Public Areas_Names As String = "1!@!2!@!3!@!4!@!5!@!6"
     Public SelMusicDir As String = ""
     Public Support_Phone As String = ""
@@ -44,7 +45,9 @@ Public Class cSettings
 
     Public Sub LoadSettings(ByVal FileName As String)
         Dim DT As DataTable = Nothing
-        OpenSimpleDataTable(FileName, DT)
+        ' A file edited by hand may end its lines in LF alone; the table text splits on CrLf.
+        Dim Text As String = OpenUnicodeTextFile(FileName)
+        If Text <> "" Then DT = ConvertTextToDataTable(Text.Replace(vbCrLf, vbLf).Replace(vbLf, vbCrLf))
         If DT Is Nothing OrElse DT.Rows.Count = 0 Then Exit Sub
         For Each F As Reflection.FieldInfo In Me.GetType.GetFields
             If DT.Columns.Contains(F.Name) Then

@@ -7,7 +7,6 @@ Public Class frmMain
     Private myInterfaceLanguage As Byte
     Private myLocation As CSS.PlaceProperties
     Private myClientStatus As String = ""
-    Private myCheckWebState As String = CheckWeb_None
     Private Const OrefAlertsAddress As String = "https://www.oref.org.il/WarningMessages/alert/alerts.json"
     Private Yishuvim1 As New cYishuvimAreas.cYishuvimAreas("sfjskjfs45395")
     Friend conInternetConnection As Boolean
@@ -25,6 +24,7 @@ Public Class frmMain
         cDictionary.InsertDictionary()
         pSettings.LoadSettings(MainPath & "Setting.txt")
         Gate1 = New Gate(pss)
+        If Not Password_Is_True Then Check_Password(Read_Registry_Password())
         IO.Directory.CreateDirectory(MainPath & DirNameGeneralData)
         OpenProtocolFile(MainPath & DirNameGeneralData & ProtocolFileName)
         OpenHolidaysNewTable(MainPath & "Holidays\" & pSettings.HolidaysFilename)
@@ -70,9 +70,11 @@ Public Class frmMain
         End With
         conState = 2
         conIsHide = pSettings.Is_Hide
+        conCheckWebState = pSettings.CheckWebState
     End Sub
 
     Private Sub frmMain_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        EventTableAlramAboutChange(myFileChanged, myFilename, dtEvents)
         bsp.CloseClip()
         pSettings.SaveSettings(MainPath & "Setting.txt")
         SaveProtocolFile(MainPath & DirNameGeneralData & ProtocolFileName, DtProtocol)
@@ -169,10 +171,10 @@ Public Class frmMain
 
     Public Property conCheckWebState() As String
         Get
-            Return myCheckWebState
+            Return pSettings.CheckWebState
         End Get
         Set(ByVal Value As String)
-            myCheckWebState = Value
+            pSettings.CheckWebState = Value
             tmrCheckSiren.Enabled = Value <> CheckWeb_None
         End Set
     End Property
@@ -225,6 +227,7 @@ Public Class frmMain
     End Sub
 
     Private Sub tsbHolidays_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsbHolidays.Click
+        frmHolidays.conInterfaceLanguage = ConInterfaceLanguage
         frmHolidays.ShowDialog(Me)
     End Sub
 

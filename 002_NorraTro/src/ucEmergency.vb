@@ -94,7 +94,7 @@ Public Class ucEmergency
         tsEmergency.BackColor = Me.BackColor
     End Sub
     Private Sub ucEmergency_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-
+        Me.RefreshBinding()
     End Sub
 
     Private Sub tsbAddEvent_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbAddEvent.Click
@@ -119,6 +119,7 @@ Public Class ucEmergency
             ' The dialog is a shared default instance, so the flag is cleared before it is shown.
             ' Without that, an earlier OK would count again.
             .IsOkExit = False
+            .conInterfaceLanguage = InterfaceLanguage
             .ShowDialog()
 
             If .IsOkExit Then

@@ -179,6 +179,7 @@ Public Class ucEvents
     ''' Opens frmEditEvent on the row; returns True when it ends with OK and the row was written.
     ''' </summary>
     Private Function EditEvent_Sub(ByVal Dv As DataRowView) As Boolean
+        dgEvents.EndEdit()
         With frmEditEvent
             .prInterfaceLanguage = InterfaceLanguage
             BindDataRowToForm(Dv)

@@ -244,7 +244,7 @@ Public Class ucMain
                     DlgRes = MsgBox(cDictionary.SelectValue("אי אפשר לשנות תאריך במצב זמן אמת", Me.InterfaceLanguage) +
                         vbNewLine + cDictionary.SelectValue("האם ברצונך לעבור למצב סימולציה?", Me.InterfaceLanguage), vbYesNo + vbMsgBoxRight + vbMsgBoxRtlReading)
                     If DlgRes = MsgBoxResult.Yes Then
-                        Me.conState = 1
+                        frmMain.conState = 1
                         Me.conCivilDate = selCivilDate
                     End If
                 Else

@@ -51,7 +51,7 @@ Public Class ucMonthlyCal_A
     Const Browse_Key As String = "Browse_Key"
     ''' <summary>
     ''' Browse_Key lets arrow keys move the day and lets SetFrame pull focus. Browse_Cmb, set when a
-    ''' list gets focus, turns both off until a day cell is clicked.
+    ''' list or the time picker gets focus, turns both off until a day cell is clicked.
     ''' </summary>
     Dim BrowseState As String = Browse_Key
 
@@ -1041,6 +1041,7 @@ Public Class ucMonthlyCal_A
             .Left = 5
 
             AddHandler .TimeChanged, AddressOf Time_Changed_Sub
+            AddHandler .Enter, AddressOf cmb_GotFocus
 
             pnlCalendarType.Controls.Add(ucTimePicker1)
 

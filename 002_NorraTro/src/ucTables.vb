@@ -273,9 +273,9 @@ Public Class ucTables
         Next
     End Sub
 
-    Private Sub cmbCalendarType_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbCalendarType.SelectedIndexChanged
+    Private Sub cmbCalendarType_SelectionChangeCommitted(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbCalendarType.SelectionChangeCommitted
         ' Only the user's choice resets the period, to the whole year of that calendar.
-        If cmbCalendarType.Focused And cmbCalendarType.SelectedIndex >= 0 Then
+        If cmbCalendarType.SelectedIndex >= 0 Then
             ShowPeriod(modEventsTables.NewDataRowEvent("", CalendarTypes(cmbCalendarType.SelectedIndex)))
         End If
     End Sub

@@ -201,7 +201,7 @@ Namespace Un4seen.Bass
                         Dim chunkSize As Long = br.ReadUInt32()
                         Dim nextChunk As Long = br.BaseStream.Position + chunkSize + (chunkSize And 1)
                         If id = "fmt " AndAlso chunkSize >= 12 Then
-                            br.ReadInt32() : rate = br.ReadUInt32()
+                            br.ReadInt64() : rate = br.ReadUInt32()
                         ElseIf id = "data" Then
                             data = Math.Min(chunkSize, br.BaseStream.Length - br.BaseStream.Position)
                             Exit While

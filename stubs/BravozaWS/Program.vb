@@ -3,7 +3,10 @@
 ' (SOAP 1.1, document/literal wrapped, namespace http://notify-service.example/), on any path of
 ' http://127.0.0.1:PORT/. Each message's fields go to a new UTF-8 file in the outbox folder as
 ' "name: value" lines; the result is True once the file is written, False if it can't be.
-' A request it can't read gets a SOAP fault. Usage: mono BravozaWS.exe [port=8731] [outbox=./outbox]
+' A request it can't read gets a SOAP fault. It is also the update server's file server (frmHolidays'
+' holiday download, reached through the program's proxy setting): a GET is answered with the file
+' that the URL's path names under the files folder, or 404. It answers this machine only.
+' Usage: mono BravozaWS.exe [port=8731] [outbox=./outbox] [files=./files]
 Imports System.IO
 Imports System.Net
 Imports System.Text
@@ -20,21 +23,31 @@ Module Program
         {"SendContactUsMail", {"from", "to", "subject", "body"}}}
 
     Private Outbox As String
+    Private Files As String
     Private MessageCount As Integer
 
     Sub Main(ByVal args() As String)
         Dim port As Integer = If(args.Length > 0, CInt(args(0)), 8731)
         Outbox = Path.GetFullPath(If(args.Length > 1, args(1), "outbox"))
         Directory.CreateDirectory(Outbox)
+        Files = Path.GetFullPath(If(args.Length > 2, args(2), "files"))
 
         Dim listener As New HttpListener()
-        listener.Prefixes.Add("http://127.0.0.1:" & port & "/")
+        ' Any host: a request through a proxy names the update server's host.
+        listener.Prefixes.Add("http://+:" & port & "/")
         listener.Start()
-        Console.WriteLine("BravozaWS listening on http://127.0.0.1:" & port & "/ , outbox " & Outbox)
+        Console.WriteLine("BravozaWS listening on port " & port & ", outbox " & Outbox & ", files " & Files)
         Do
             Dim context As HttpListenerContext = listener.GetContext()
             Try
-                Answer(context)
+                If Not IPAddress.IsLoopback(context.Request.RemoteEndPoint.Address) Then
+                    context.Response.StatusCode = 403
+                    context.Response.Close()
+                ElseIf context.Request.HttpMethod = "GET" Then
+                    ServeFile(context)
+                Else
+                    Answer(context)
+                End If
             Catch ex As Exception
                 Console.WriteLine("Error: " & ex.Message)
             End Try
@@ -79,6 +92,19 @@ Module Program
         context.Response.ContentType = "text/xml; charset=utf-8"
         context.Response.ContentLength64 = bytes.Length
         context.Response.OutputStream.Write(bytes, 0, bytes.Length)
+        context.Response.Close()
+    End Sub
+
+    Private Sub ServeFile(ByVal context As HttpListenerContext)
+        Dim fileName As String = Path.GetFullPath(Path.Combine(Files, Uri.UnescapeDataString(context.Request.Url.AbsolutePath).TrimStart("/"c)))
+        If fileName.StartsWith(Files & Path.DirectorySeparatorChar) AndAlso File.Exists(fileName) Then
+            Dim bytes() As Byte = File.ReadAllBytes(fileName)
+            context.Response.ContentLength64 = bytes.Length
+            context.Response.OutputStream.Write(bytes, 0, bytes.Length)
+        Else
+            context.Response.StatusCode = 404
+        End If
+        Console.WriteLine("GET " & context.Request.Url.AbsolutePath & ": " & context.Response.StatusCode)
         context.Response.Close()
     End Sub
 
