@@ -38,21 +38,29 @@ Friend Module TestStart
         pSettings.SaveSettings(MainPath & "Setting.txt")
     End Sub
 
-    ' Answers the next modal dialog of type T from a timer that runs inside its ShowDialog; disposing
-    ' the timer stops the wait.
-    Friend Function AnswerDialog(Of T As Form)(ByVal Answer As Action(Of T)) As Timer
+    ' Answers the modal forms as they open, from a timer that runs inside their ShowDialog: each
+    ' visible one goes to Answer, until it says it is done. Under Mono a MsgBox is a modal Form of
+    ' its own (MessageBoxForm). Disposing the timer stops the wait.
+    Friend Function AnswerDialog(ByVal Answer As Func(Of Form, Boolean)) As Timer
         Dim Tm As New Timer With {.Interval = 100}
         AddHandler Tm.Tick, Sub()
-                                For Each F As Form In Application.OpenForms
-                                    If TypeOf F Is T AndAlso F.Visible AndAlso F.Modal Then
-                                        Tm.Stop()
-                                        Answer(DirectCast(F, T))
-                                        Exit For
-                                    End If
+                                Tm.Stop()
+                                For Each F As Form In Application.OpenForms.Cast(Of Form).ToList
+                                    If F.Visible AndAlso F.Modal AndAlso Answer(F) Then Exit Sub
                                 Next
+                                Tm.Start()
                             End Sub
         Tm.Start()
         Return Tm
+    End Function
+
+    ' Answers the next modal dialog of type T.
+    Friend Function AnswerDialog(Of T As Form)(ByVal Answer As Action(Of T)) As Timer
+        Return AnswerDialog(Function(F)
+                                If TypeOf F IsNot T Then Return False
+                                Answer(DirectCast(F, T))
+                                Return True
+                            End Function)
     End Function
 
     ' Other tests point MainPath elsewhere; the running program reads it from its own folder.

@@ -37,21 +37,6 @@ Public Class WebServiceTests
         Loop
     End Sub
 
-    ' Answers the modal forms as they open: each visible one goes to Answer, until it says it is
-    ' done. Under Mono a MsgBox is a modal Form of its own (MessageBoxForm).
-    Private Shared Function AnswerDialog(ByVal Answer As Func(Of Form, Boolean)) As Windows.Forms.Timer
-        Dim Tm As New Windows.Forms.Timer With {.Interval = 100}
-        AddHandler Tm.Tick, Sub()
-                                Tm.Stop()
-                                For Each F As Form In Application.OpenForms.Cast(Of Form).ToList
-                                    If F.Visible AndAlso F.Modal AndAlso Answer(F) Then Exit Sub
-                                Next
-                                Tm.Start()
-                            End Sub
-        Tm.Start()
-        Return Tm
-    End Function
-
     ' Each MsgBox's title is noted and the box closed.
     Private Shared Function AnswerMsgBoxes(ByVal Titles As List(Of String)) As Windows.Forms.Timer
         Return AnswerDialog(Function(F)
