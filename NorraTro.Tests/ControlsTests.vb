@@ -45,6 +45,11 @@ Public Class ControlsTests
         Assert.Equal(FileName, Events.prFileName)
         Assert.Equal(1, Events.dgEvents.Rows.Count)
 
+        ' The calendar picked by keyboard, as the list's arrow keys set it, brings its whole year.
+        Tables.cmbCalendarType.SelectedIndex = 0
+        Assert.Equal(HebMonthName(5784, 1), Tables.cmbMonthStart.Text)
+        Tables.cmbCalendarType.SelectedIndex = 1
+        Assert.Equal("Jan", Tables.cmbMonthStart.Text)
         ' The period 1 Jul - 31 Aug, priority 0, disabled.
         Tables.cmbDayStart.Text = "1"
         Tables.cmbMonthStart.Text = "Jul"

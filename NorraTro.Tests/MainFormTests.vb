@@ -51,7 +51,25 @@ Public Class MainFormTests
         Main.tsbSimulation.PerformClick()
         Assert.Equal(1, Main.ucMain1.conState)
         Assert.False(Main.tsbHolidays.Enabled)
-        Main.tsbRealTime.PerformClick()
+        ' A month picked in its list in simulation moves the date. The date that real time then
+        ' writes into the still focused list is no pick: no prompt, and real time stays.
+        Dim Cal As ucMonthlyCal_A = Main.ucMain1.ucMonthlyCal1
+        Cal.conCalendarType = "Civil"
+        Cal.cmbLmonth.Focus()
+        Cal.cmbLmonth.SelectedIndex = (Cal.cmbLmonth.SelectedIndex + 6) Mod 12
+        Assert.Equal(Cal.cmbLmonth.SelectedIndex + 1, Main.ucMain1.conCivilDate.Month)
+        Dim Asked As Boolean = False
+        Using Answer = TestStart.AnswerDialog(Of Form)(Sub(F)
+                                                           Asked = True
+                                                           F.DialogResult = DialogResult.Yes
+                                                       End Sub)
+            Main.tsbRealTime.PerformClick()
+            Dim Until As Date = Now.AddSeconds(1.5)
+            Do While Now < Until
+                Application.DoEvents()
+            Loop
+        End Using
+        Assert.False(Asked)
         Assert.Equal(2, Main.conState)
         Assert.True(Main.tsbRealTime.Checked)
         ' A day picked in real time, and Yes to simulation: the whole program follows.

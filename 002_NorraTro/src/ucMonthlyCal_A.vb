@@ -54,6 +54,9 @@ Public Class ucMonthlyCal_A
     ''' list or the time picker gets focus, turns both off until a day cell is clicked.
     ''' </summary>
     Dim BrowseState As String = Browse_Key
+    ' True while conCivilDate writes the month and year lists, so their SelectedIndexChanged is
+    ' not taken as the user's.
+    Private mySettingDate As Boolean
 
     Public Event CivilDate_Changed(ByVal selCivilDate As Civil_Date, ByVal ObjType As Type)
     Public Event CalendarType_Changed(ByVal CalendarType As String)
@@ -817,6 +820,7 @@ Public Class ucMonthlyCal_A
             If Not same Then
                 Refresh_Monthly_Sch()
                 myHebDate = CivilDateToHebrew_Date(MyCivilDate, myPlace.nTimeZone)
+                mySettingDate = True
                 ' The Hebrew year list index is year - 5751; for example, 5769 gives 18.
                 cmbHyear.SelectedIndex = myHebDate.Year - 1 - 5750
                 ' Rebuilding the month list clears its selection, so cmbHmonth is set only after
@@ -828,6 +832,7 @@ Public Class ucMonthlyCal_A
                 cmbLmonth.SelectedIndex = MyCivilDate.Month - 1
 
                 cmbHmonth.SelectedIndex = myHebDate.Month - 1
+                mySettingDate = False
 
             End If
 
@@ -1266,9 +1271,9 @@ StopLoops:
 
     Private Sub cmbHyear_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbHyear.SelectedIndexChanged
 
-        ' The Focused check limits this to user picks, so the index writes in conCivilDate are
-        ' ignored while the list lacks focus. The other lists use the same guard.
-        If sender.Focused Then
+        ' The Focused check and mySettingDate limit this to user picks, so the index writes in
+        ' conCivilDate are ignored. The other lists use the same guard.
+        If sender.Focused And Not mySettingDate Then
 
             Dim Diff As Int16
 
@@ -1291,7 +1296,7 @@ StopLoops:
 
     Private Sub cmbLyear_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbLyear.SelectedIndexChanged
 
-        If sender.Focused Then
+        If sender.Focused And Not mySettingDate Then
 
             Dim selCivilDate As Civil_Date = MyCivilDate
             ' Index i is civil year 1990 + i; the day and hour are kept.
@@ -1306,7 +1311,7 @@ StopLoops:
 
     Private Sub cmbLmonth_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbLmonth.SelectedIndexChanged
 
-        If sender.Focused Then
+        If sender.Focused And Not mySettingDate Then
 
             Dim selCivilDate As Civil_Date = MyCivilDate
             selCivilDate.Month = cmbLmonth.SelectedIndex + 1
@@ -1366,7 +1371,7 @@ StopLoops:
 
     Private Sub cmbHmonth_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbHmonth.SelectedIndexChanged
 
-        If sender.Focused Then
+        If sender.Focused And Not mySettingDate Then
 
             myHebDate.Month = cmbHmonth.SelectedIndex + 1
 

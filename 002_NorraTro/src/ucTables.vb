@@ -273,8 +273,9 @@ Public Class ucTables
         Next
     End Sub
 
-    Private Sub cmbCalendarType_SelectionChangeCommitted(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbCalendarType.SelectionChangeCommitted
-        ' Only the user's choice resets the period, to the whole year of that calendar.
+    Private Sub cmbCalendarType_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbCalendarType.SelectedIndexChanged
+        ' The user's choice, by mouse or keyboard, resets the period to the whole year of that
+        ' calendar. When ShowPeriod writes the box, it then shows the row's own period.
         If cmbCalendarType.SelectedIndex >= 0 Then
             ShowPeriod(modEventsTables.NewDataRowEvent("", CalendarTypes(cmbCalendarType.SelectedIndex)))
         End If
