@@ -25,10 +25,7 @@ Public Class AlertTests
         File.WriteAllText(Feed, "{""data"":[""חיפה""]}")
         Main.tmrCheckSiren_Tick(Nothing, Nothing)
         Assert.Equal(AudioState_Bell, Main.conAudioState)
-        Dim Until As Date = Now.AddSeconds(3)
-        Do While Not Main.ucMain1.lblFileName.Text.Contains("bell.wav") And Now < Until
-            Application.DoEvents()
-        Loop
+        TestStart.RunTimersUntil(Function() Main.ucMain1.lblFileName.Text.Contains("bell.wav"), 3)
         Assert.Contains("bell.wav", Main.ucMain1.lblFileName.Text)
 
         ' The locality's area (as the alert areas list it) counts too.

@@ -14,10 +14,7 @@ Public Class MainFormTests
         ' The alert mode kept in Setting.txt polls again.
         Assert.True(TestStart.AlertPollingAtStart)
         ' The clock's next ticks ring the event.
-        Dim Until As Date = Now.AddSeconds(3)
-        Do While bsp.prBASS_ACTIVE <> 1 And Now < Until
-            Application.DoEvents()
-        Loop
+        TestStart.RunTimersUntil(Function() bsp.prBASS_ACTIVE = 1, 3)
         Assert.Equal(1, bsp.prBASS_ACTIVE)
         Assert.Contains("bell.wav", Main.ucMain1.lblFileName.Text)
     End Sub
@@ -64,10 +61,7 @@ Public Class MainFormTests
                                                            F.DialogResult = DialogResult.Yes
                                                        End Sub)
             Main.tsbRealTime.PerformClick()
-            Dim Until As Date = Now.AddSeconds(1.5)
-            Do While Now < Until
-                Application.DoEvents()
-            Loop
+            TestStart.RunTimersUntil(Function() Asked, 1.5)
         End Using
         Assert.False(Asked)
         Assert.Equal(2, Main.conState)

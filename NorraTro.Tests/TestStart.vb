@@ -63,6 +63,14 @@ Friend Module TestStart
                             End Function)
     End Function
 
+    ' Lets the program's timers run until Done says so or the seconds have passed.
+    Friend Sub RunTimersUntil(ByVal Done As Func(Of Boolean), ByVal Seconds As Double)
+        Dim Until As Date = Now.AddSeconds(Seconds)
+        Do While Not Done() And Now < Until
+            Application.DoEvents()
+        Loop
+    End Sub
+
     ' Other tests point MainPath elsewhere; the running program reads it from its own folder.
     Friend ReadOnly ProgramFolder As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c, "/"c) & "\"
 
