@@ -1001,7 +1001,7 @@ Loopend:
         'Start declaring rising, transited and setting
         theta0 = HoursAngle(Decl, TP.nLatitude, h0, 0)
         If theta0 = NoSetting Then
-            UTtransit = theta0
+            UTsetting = theta0
             UTrising = theta0
             ' With no crossing, only m(0), the transit, is refined.
             iterno = 0
@@ -1036,8 +1036,10 @@ Loopend:
             Next
         Next
         UTtransit = mjd + m(0)
-        UTrising = mjd + m(1)
-        UTsetting = mjd + m(2)
+        If theta0 <> NoSetting Then
+            UTrising = mjd + m(1)
+            UTsetting = mjd + m(2)
+        End If
     End Sub
 
     Public Function HoursAngle(ByVal Declination As Double, ByVal PlaceLatitude As Object, ByVal HorizonDistance As Double, ByVal Height As Short) As Double
@@ -1094,7 +1096,7 @@ Loopend:
         Dim DeltaT As Double = (ET - 2451545) / 36525 ' in Julian centuries
         ' The coefficients are in arcseconds, so they are divided by 3600 before being added to
         ' the degree value. The local DeltaT here is Julian centuries, not the DeltaT function.
-        Obliquity = 23.444846666666667 + (-46.815 / 60 / 60 * DeltaT) + (-0.00059 / 3600 * DeltaT ^ 2) + (0.001813 / 3600 * DeltaT ^ 3)
+        Obliquity = 23.439291111111111 + (-46.815 / 60 / 60 * DeltaT) + (-0.00059 / 3600 * DeltaT ^ 2) + (0.001813 / 3600 * DeltaT ^ 3)
     End Function
     Public Function SunLong(ByVal ET As Double) As Double
         Static ETSun As Double
@@ -1204,7 +1206,7 @@ Loopend:
         Return CSng(1.02 / Tangent(StarAltitude + 10.3 / (StarAltitude + 5.11)) / 60)
     End Function
     Public Function EarthRadius(ByVal Latitude As Single) As Double
-        Return 6378.14 * (0.9983271 + 0.0016764 * Cosine(2 * Latitude) - 0.0000035 * Math.Cos(4 * Latitude))
+        Return 6378.14 * (0.9983271 + 0.0016764 * Cosine(2 * Latitude) - 0.0000035 * Cosine(4 * Latitude))
     End Function
 
     Public Sub SunData(ByVal ET As Double, ByVal TP As CSS.PlaceProperties, ByRef Star As CSS.StarData)
