@@ -594,7 +594,7 @@ E:          Return CivilDate(9999, 9, 9, 12.0)
 
                 'First 4 days of the Year are in the 1st Week Of the year...
                 If BeginingYearDay <= 4 Then
-                    dayofYear = CShort(dayofYear + BeginingYearDay)
+                    dayofYear = CShort(dayofYear + (BeginingYearDay + 7 - 1))
                 Else
                     dayofYear = CShort(dayofYear + (BeginingYearDay - 7))
                 End If
@@ -917,6 +917,7 @@ E:          Return CivilDate(9999, 9, 9, 12.0)
         Dim OldHours As Single, positive As String
         Dim JD_NewYearStart As Double, JD_NewYearEnd As Double, NewMonth As Int16, NewDay As Int16, JewishMonth As Int16, z As Integer
         Dim SelectedView_Option As String = ViewOptionProperty
+        Civil_Hrs = TP.nTimeZone : Civil_Summer = CShort(TP.nSummer)
         Select Case SelectedView_Option
 
             Case "Fixed Text" : Return Details
@@ -965,7 +966,7 @@ E:          Return CivilDate(9999, 9, 9, 12.0)
                 ' Uses the .NET week rule with weeks starting on Sunday. myCal is the
                 ' invariant culture calendar, so the result does not depend on the user's
                 ' culture settings.
-                Dim weekUSA As Int16 = CShort(myCal.GetWeekOfYear(dt, System.Globalization.CalendarWeekRule.FirstFourDayWeek, DayOfWeek.Sunday))
+                Dim weekUSA As Int16 = CShort(myCal.GetWeekOfYear(dt, System.Globalization.CalendarWeekRule.FirstDay, DayOfWeek.Sunday))
                 Return (weekUSA.ToString)
 
             Case "2001" '--------- Jewish Day in Loazi
@@ -1245,7 +1246,7 @@ E:          Return CivilDate(9999, 9, 9, 12.0)
         ' When both ends of the week are in one month, the month name is written only once.
         If Txt(0) = txt2(0) Then
             x = UBound(Txt)
-            Return (txt2(1) & " - " & Txt(1) & " " & Txt(0))
+            Return (Txt(1) & " - " & txt2(1) & " " & Txt(0))
         Else
             Return Txt(1) & " " & Txt(0) & " - " & txt2(1) & " " & txt2(0)
         End If
