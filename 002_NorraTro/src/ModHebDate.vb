@@ -516,7 +516,7 @@ Public Module ModHebDate
                     Ans.Rows(iRow)(5) = DV(Index).Item("MafTp")
                 End If
                 Dim Mafpar1 As String = SpecialHaftaraOrMaftir(MyHebDate, Chool, "מפטיר")
-                Dim MafIndex1 As Short
+                Dim MafIndex1 As Short = -1
                 If Mafpar1 <> "" Then
                     MafIndex1 = DV.Find(Mafpar1)
                 End If
@@ -613,7 +613,7 @@ Public Module ModHebDate
                         Case "ו׳ דחנוכה", "ו׳ דחנוכה ר״ח"
                             iRow = 4
                             MyParasha = "ו׳ דחנוכה"
-                        Case "ז׳ דחנוכה ר״ח"
+                        Case "ז׳ דחנוכה ר״ח", "ז׳ דחנוכה"
                             If (MyHebDate.Day = 1) Then
                                 iRow = 4
                                 MyParasha = "ז׳ דחנוכה ר״ח"
