@@ -66,6 +66,11 @@ Public Class SettingsAndAudioTests
         Assert.Equal(60, CInt(dvAudioSourcesEnable.Item(3)("Volume")))
         Assert.Equal(CByte(35), CType(dvAudioSourcesEnable(AudioState_EmergencySound)("Volume"), Byte))
         Assert.Equal(100, CInt(Val(dvAudioSourcesEnable(AudioState_Siren)("Volume"))))
+        ' An event's list whose first file is gone still plays the next one.
+        If bsp Is Nothing Then bsp = New cBassPlayer
+        bsp.Play_Playlist({MainPath & "gone.wav", TestStart.ProgramFolder & "Media\bell.wav"}, CByte(dvAudioSourcesEnable.Item(3)("Volume")), False)
+        Assert.Equal(1, bsp.prBASS_ACTIVE)
+        bsp.CloseClip()
     End Sub
 
     <Fact>
@@ -140,6 +145,6 @@ Public Class SettingsAndAudioTests
         bsp.PrintOnLogFile("Clear")
         Dim Log As String = File.ReadAllText(MainPath & "GeneralData\LogFile.txt")
         Assert.DoesNotContain("first", Log)
-        Assert.Contains("Clear", Log)
+        Assert.DoesNotContain("Clear", Log)
     End Sub
 End Class

@@ -177,7 +177,7 @@ Public Class cBassPlayer
                     Case BASSError.BASS_ERROR_BUFLOST
                         Bass.BASS_Free()
                         bErr = Bass.BASS_Init(myDeviceIndex + 1, 44100, 0, prWinInt)
-                        bErr = Bass.BASS_ChannelPlay(stream, False)
+                        If OpenMediaFile(Filename) Then bErr = Bass.BASS_ChannelPlay(stream, False)
                     Case Else
                         ErrorReport("Play", "BASS_ChannelPlay")
                 End Select
@@ -206,12 +206,12 @@ Public Class cBassPlayer
 
         Dim FileInf As FileInfo = New FileInfo(FileName)
         Cmd = ""
-        If FileInf.Length = 0 Then
+        If FileInf.Exists AndAlso FileInf.Length = 0 Then
             Cmd = cDictionary.SelectValue("הקובץ ריק", InterfaceLanguage)
         End If
 
         If stream = 0 Then
-            ErrorReport("GetAudioDuration ," & Cmd, "FileName=" & FileInf.Name & vbCrLf & "BASS_StreamCreateFile ,Length=" & FileInf.Length.ToString)
+            ErrorReport("GetAudioDuration ," & Cmd, "FileName=" & FileInf.Name & vbCrLf & "BASS_StreamCreateFile ,Length=" & If(FileInf.Exists, FileInf.Length.ToString, "-"))
         End If
 
         ' Mode 0 gives the length in bytes, which is then converted to seconds. For example,
@@ -369,6 +369,7 @@ Public Class cBassPlayer
         If Txt = "Clear" Then
             FileOpen(1, MainPath & "GeneralData\LogFile.txt", OpenMode.Output)
             FileClose(1)
+            Exit Sub
         End If
 
         ' Write encloses the text in quotes and adds no line end, hence the explicit vbCrLf. File
@@ -482,7 +483,7 @@ Public Class cBassPlayer
                 ' below and reported through ErrMessage.
                 For indx1 As Short = 0 To myPlaylistFiles.Length - 1
                     FileInf = New FileInfo(myPlaylistFiles(indx1))
-                    If FileInf.Exists And FileInf.Length > 100 Then
+                    If FileInf.Exists AndAlso FileInf.Length > 100 Then
                         Select Case FileInf.Extension.ToLower.Replace(".", "")
                             Case "mp3", "snd", "wav", "wma", "wmv"
                                 Dim dr As DataRow = dtPlayList.NewRow
