@@ -30,7 +30,7 @@ Public Class cHebrewDate
             ' stored date stays as it was. A message box appears only when ShowMsgBox is set.
             If value.Day > 30 Or value.Day < 1 Then
                 If ShowMsgBox Then MsgBox(value.Day.ToString & " יום לא חוקי")
-            ElseIf value.Month > ModHebDate.HebMonthsCount(value.Year) Then
+            ElseIf value.Month > ModHebDate.HebMonthsCount(value.Year) Or value.Month < 1 Then
                 If ShowMsgBox Then MsgBox(value.Month.ToString & " חודש לא חוקי")
             ElseIf value.Year > 6000 Or value.Year <= 0 Then
                 If ShowMsgBox Then MsgBox(value.Year.ToString & " שנה לא חוקית")
