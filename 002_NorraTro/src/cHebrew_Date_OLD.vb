@@ -528,7 +528,7 @@ Class cHebrew_Date_OLD
         Hours = FNW24(Hours)
 
         ' Convert JD to year, month & day, Note: JD 0 = January 1, 4713 B.C
-        TS = JD + (TimeZone + Summer) / 24    'fixing
+        TS = Int(JD + (TimeZone + Summer) / 24 + 0.5)    'fixing
 
         ' From this day number on, the Gregorian century correction T5 is added. Earlier day
         ' numbers are treated as Julian.
