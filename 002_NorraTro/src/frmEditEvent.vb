@@ -235,8 +235,9 @@ Public Class frmEditEvent
 
         AllFilenames = txtAllFileNames_Real.Text
 
-        ff = Val(lblDuration.Text)
+        ff = nudDuration.Value
         Get_Filenames_String_A_Durations_Sum(AllFilenames, ff)
+        nudDuration.Value = CDec(ff)
 
         txtAllFileNames_Real.Text = AllFilenames
 
@@ -279,7 +280,7 @@ Public Class frmEditEvent
                     ' ends in one. A folder outside the root is refused, and the text is left
                     ' unchanged.
                     If (NewDire.FullName & "\").Contains(MainMediaPath) = True Then
-                        txtSelMusicDir.Text = .SelectedPath.Replace(MainMediaPath, "")
+                        txtSelMusicDir.Text = (NewDire.FullName & "\").Replace(MainMediaPath, "").TrimEnd("\"c)
                     Else
                         MsgBox("Select just from main media path !")
                     End If
