@@ -142,5 +142,18 @@ Public Class ControlsTests
         Assert.Equal(10, R("Day"))
         Assert.Equal(1, R("DaysDuration"))
         Assert.True(HolidaysFileChanged)
+
+        ' Deleting the first of two holidays selects the one left.
+        Directory.CreateDirectory(MainPath & "Holidays")
+        pSettings.HolidaysFilename = "Test.hol"
+        Dim R2 As DataRow = dtHolidaysNew.NewRow
+        R2("Name") = "Shavuot" : R2("Year") = 2026 : R2("Month") = 5 : R2("Day") = 22 : R2("DaysDuration") = 1
+        R2("Days") = TicksToDays(New Date(2026, 5, 22).Ticks)
+        dtHolidaysNew.Rows.Add(R2)
+        Using Answer = AnswerDialog(Of Form)(Sub(F) F.DialogResult = DialogResult.Yes)
+            Holidays.tsbDelete.PerformClick()
+        End Using
+        Assert.Equal(0, HolidaysIndex)
+        Assert.Equal("Shavuot", dvHolidaysNew(HolidaysIndex)("Name"))
     End Sub
 End Class

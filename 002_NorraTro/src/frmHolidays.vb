@@ -68,7 +68,7 @@ Public Class frmHolidays
 
         Dim EditMode As Boolean = True
         ' Double-clicking only opens the editor while advanced mode is on.
-        If chkAdvance.Checked Then EditHoliday_Sub(dvHolidaysNew.Item(HolidaysIndex), EditMode)
+        If chkAdvance.Checked AndAlso HolidaysIndex >= 0 Then EditHoliday_Sub(dvHolidaysNew.Item(HolidaysIndex), EditMode)
     End Sub
 
     Private Sub DG1_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dg1.CellContentClick
@@ -191,9 +191,9 @@ Public Class frmHolidays
 
     Private Sub tsbEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbEdit.Click
         Dim EditMode As Boolean = True
-        ' Beeps instead of editing when the index is past the last row, for example on an empty
-        ' list.
-        If HolidaysIndex > dvHolidaysNew.Count - 1 Then
+        ' Beeps instead of editing when the index is before the first row or past the last row,
+        ' for example on an empty list.
+        If HolidaysIndex < 0 Or HolidaysIndex > dvHolidaysNew.Count - 1 Then
             Beep()
             Return
 
@@ -357,7 +357,7 @@ Public Class frmHolidays
             Save_Holidays_File()
             RefreshBinding()
 
-            If (iRow > 0) Then conIndex = iRow - 1 Else conIndex = 1
+            If (iRow > 0) Then conIndex = iRow - 1 Else conIndex = 0
 
         End If
 
