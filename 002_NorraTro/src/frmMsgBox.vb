@@ -12,7 +12,7 @@ Public Class frmMsgBox
                     Me.RightToLeft = Windows.Forms.RightToLeft.Yes
                     Call changeFontName("Sakkal majalla", 1, Me)
                 Case 0 ' אנגלי
-                    Me.RightToLeft = Windows.Forms.RightToLeft.Yes
+                    Me.RightToLeft = Windows.Forms.RightToLeft.No
                     Call changeFontName("Arial", 1, Me)
 
             End Select
