@@ -172,7 +172,6 @@ Partial Public Class frmOptions
 
             btnSelectMediaFolder.Text = SelectValue("בחר תיקיית מדיה", InterfaceLanguage)
             chkShowRestartBtn.Text = SelectValue("כפתור אתחול", InterfaceLanguage)
-            chkShowRestartBtn.Text = SelectValue("אפשרויות", InterfaceLanguage)
 
             btnCheckLicenceStatus.Text = SelectValue("בדוק מצב רישיון", InterfaceLanguage)
             btnImport.Text = SelectValue("ייבא רישיון", InterfaceLanguage)
@@ -184,7 +183,7 @@ Partial Public Class frmOptions
 
             lnkUpdate.Text = SelectValue("עדכן את התוכנה", InterfaceLanguage)
 
-            chkShowRestartBtn.Text = SelectValue("פיתוח התוכנה - חברה לדוגמה" & vbNewLine &
+            lblAuthor.Text = SelectValue("פיתוח התוכנה - חברה לדוגמה" & vbNewLine &
                                 "רחוב הדוגמה 1 עיר לדוגמה 0000000" & vbNewLine &
                                 "ישראל  טל' 000-0000000", InterfaceLanguage)
 
