@@ -715,7 +715,7 @@ SightMoonNotV1:
     Public Function PostionAngle(ByVal RaMoon As Double, ByVal DeMoon As Double, ByVal RaSun As Double, ByVal DeSun As Double) As Double
         Dim Num As Single = Cosine(DeSun) * Sine(RaSun - RaMoon)
         Dim Den As Single = Cosine(DeMoon) * Sine(DeSun) - Sine(DeMoon) * Cosine(DeSun) * Cosine(RaSun - RaMoon)
-        PostionAngle = ArcTangent(Num / Den)
+        PostionAngle = Fnw360(RadToDeg(Atan2(Num, Den)))
     End Function
 
     '==================================================================================
@@ -1159,7 +1159,7 @@ SightMoonNotV1:
 
         DT67.Rows.Add()
         DT67.Rows(4)(0) = "אחוז תאורה" : DT67.Rows(4)(1) = Format(Light, "##0.0") & "%"
-        DT67.Rows(4)(2) = "זווית קרני הירח" : DT67.Rows(4)(3) = Format(-MoonKerenA1, "##0.0")
+        DT67.Rows(4)(2) = "זווית קרני הירח" : DT67.Rows(4)(3) = Format(MoonKerenA1, "##0.0")
 
         DT67.Rows.Add()
         DT67.Rows(5)(0) = "רום השמש" : DT67.Rows(5)(1) = Format(SunAltitude, "##0.00")
