@@ -146,7 +146,7 @@ Module modMain
 
     Public Function GetlblInformationText(ByVal InterfaceLanguage As Byte) As String
         Return cDictionary.SelectValue("החופשות לפי קובץ", InterfaceLanguage) & """" _
-            & ModPro.pSettings.HolidaysFilename.Replace(".hol", "").Replace(".hol", "").Replace(".Hol", "") _
+            & ModPro.pSettings.HolidaysFilename.Replace(".hol", "").Replace(".HOL", "").Replace(".Hol", "") _
             & "״"
 
     End Function
