@@ -6,8 +6,9 @@ Module modNewVersion
         Try : Dim myHttpWebRequest As HttpWebRequest = HttpWebRequest.Create(FileName)
             myHttpWebRequest.Credentials = New System.Net.NetworkCredential
             myHttpWebRequest.Method = "GET"
-            Dim myHttpWebResponse As HttpWebResponse = myHttpWebRequest.GetResponse()
-            Return myHttpWebResponse.LastModified
+            Using myHttpWebResponse As HttpWebResponse = myHttpWebRequest.GetResponse()
+                Return myHttpWebResponse.LastModified
+            End Using
         Catch ex As Exception : Dim d1 As New Date(2000, 1, 1) : Return d1
         End Try
     End Function
