@@ -79,10 +79,14 @@ Public Class MainFormTests
         ' The message saved before the start is in the grid and plays from it.
         Dim Emergency As ucEmergency = Main.ucMain1.ucEmergency1
         Assert.Equal("Drill", Emergency.dgEmergency("AlarmName", 0).Value)
+        dvEmergencySounds(0)("Loop_Count") = 0S
         Emergency.tsbPlay.PerformClick()
         Assert.Equal(1, bsp.prBASS_ACTIVE)
         Assert.Contains("drill.wav", Main.ucMain1.lblFileName.Text)
-        Emergency.tsbStop_Click_Sub()
+        ' Played to its end, it leaves the emergency state and Play ready for the next message.
+        TestStart.RunTimersUntil(Function() Emergency.tsbPlay.Enabled, 5)
+        Assert.True(Emergency.tsbPlay.Enabled)
+        Assert.Equal(3, Main.conState)
         Main.tsbRealTime.PerformClick()
     End Sub
 

@@ -111,6 +111,10 @@ Public Class ucEmergency
         SignRow(R1.Item("AlarmName"))
         Dim IsOkExit As Boolean = False
         EditEvent_Sub(dvEmergencySounds(SelRowIndex))
+        If Not frmEditEmergencySoundEvent.IsOkExit Then
+            R1.Delete()
+            dtEmergencySounds.AcceptChanges()
+        End If
     End Sub
     Private Sub EditEvent_Sub(ByRef Dv As DataRowView)
 
@@ -170,7 +174,7 @@ Public Class ucEmergency
     End Sub
 
     Private Sub tsbEditEvent_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsbEditEvent.Click
-        If SelRowIndex >= 0 And dtEmergencySounds.Rows.Count > 0 Then
+        If SelRowIndex >= 0 And dtEmergencySounds.Rows.Count > 0 And SelRowIndex < dvEmergencySounds.Count Then
             EditEvent_Sub(dvEmergencySounds(SelRowIndex))
         End If
     End Sub
@@ -184,7 +188,7 @@ Public Class ucEmergency
         Select Case prEditMode
             Case False
                 ' Clicks start playback only in state 3 and outside edit mode.
-                If myState = 3 Then
+                If myState = 3 And selIndex >= 0 Then
                     PlayAlarm(selIndex)
                 End If
             Case True
@@ -205,7 +209,7 @@ Public Class ucEmergency
             Case False
 
                 ' answer the sound Sub
-                If myState = 3 Then
+                If myState = 3 And SelRowIndex >= 0 Then
                     PlayAlarm(SelRowIndex)
                 End If
 
@@ -242,9 +246,11 @@ Public Class ucEmergency
         Emergency_Sound_Sub(SelRowIndex)
     End Sub
     Friend Sub Emergency_Sound_Sub(ByVal Index As Short)
+        frmMain.LastFrmMainState = frmMain.conState
+        frmMain.conState = State_Emergency
         PlayPause = 1
         LoopCounter = 0
-        Play_Emergency_Sound(SelRowIndex)
+        Play_Emergency_Sound(Index)
         tmrEmergency.Enabled = True
 
 
@@ -309,6 +315,8 @@ Public Class ucEmergency
         bsp.CloseClip()
 
         tsbPlay.Image = My.Resources.Z_Play
+        tsbPlay.Enabled = True
+        tsbStop.Enabled = False
         PlayPause = 1 'Play
         tmrEmergency.Enabled = False
 
