@@ -461,7 +461,7 @@ Public Class ucMain
             ' ex_sec is static, so error rows are written to the protocol at most once per 60
             ' seconds of time of day.
             Static ex_sec As Integer
-            If Now.TimeOfDay.TotalSeconds > ex_sec + 60 Then
+            If Now.TimeOfDay.TotalSeconds > ex_sec + 60 Or Now.TimeOfDay.TotalSeconds < ex_sec Then
                 ex_sec = Now.TimeOfDay.TotalSeconds
                 If frmMain.conState = 2 Then
                     ' Row 0's text is logged when no event was found.
