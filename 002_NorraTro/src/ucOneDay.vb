@@ -229,6 +229,7 @@ Partial Public Class ucOneDay
             Dim Pic As New Bitmap(Me.Width, Me.Height)
             Dim grObj As System.Drawing.Graphics = Graphics.FromImage(Pic)
             PaintMe(grObj, Me.sHebDay, sDescription, bIsChagOrShabat)
+            grObj.Dispose()
             Return Pic
         End Get
     End Property
@@ -522,7 +523,10 @@ Partial Public Class ucOneDay
         Dim FontStyl As FontStyle
         If Bold Then FontStyl = FontStyle.Bold Else FontStyl = FontStyle.Regular
 
-        Dim objSize As SizeF = grObj.MeasureString(Txt, New Font(FontName, MaxFontSize, FontStyl))
+        Dim objSize As SizeF
+        Using MaxFnt As New Font(FontName, MaxFontSize, FontStyl)
+            objSize = grObj.MeasureString(Txt, MaxFnt)
+        End Using
 
         'Calculate optimal font size
         Dim NewFontSize As Single = MaxFontSize * Rect.Height / 60
@@ -577,8 +581,12 @@ Partial Public Class ucOneDay
 
         ' Text that would need 6 points or less is not drawn at all, unless max-letter mode is on.
         If Fnt.Size > 6 Or myIsMaxLetterSize = True Then
-            grObj.DrawString(Txt, Fnt, New Drawing.SolidBrush(SelForeColor), XPos, YPos, sf)
+            Using Br As New Drawing.SolidBrush(SelForeColor)
+                grObj.DrawString(Txt, Fnt, Br, XPos, YPos, sf)
+            End Using
         End If
+        Fnt.Dispose()
+        sf.Dispose()
 
     End Sub
 
@@ -679,6 +687,7 @@ Partial Public Class ucOneDay
 
                 i = RectDayName.X
                 Gr.DrawLine(Pn, i, 0, i, h)
+                Pn.Dispose()
             End If
 
 
