@@ -17,7 +17,7 @@ Public Class ControlsTests
         MainPath = Path.Combine(Path.GetTempPath(), "ctl_" & Guid.NewGuid.ToString("N")) & "\"
         Directory.CreateDirectory(MainPath & "EventsTables")
         cDictionary.InsertDictionary()
-        ' Behind the licence checks only as NOTES §3 allows: the test sets them itself.
+        ' Behind the licence checks: the test sets them itself.
         Password_Is_True = True
         Dll_Licence_Stage = DLL_Licence_Stage_Advance
         If bsp Is Nothing Then bsp = New cBassPlayer

@@ -16,7 +16,7 @@ Public Class ParashaTests
     Public Sub SaturdayShowsTheWeeksPortion(ByVal Y As Integer, ByVal M As Integer, ByVal D As Integer, ByVal Place As Integer, ByVal Expected As String)
         Dim G As New Gate(pss)
         ' The start's Gate turns the date engine off for the placeholder password; the test gets
-        ' behind it only as NOTES §3 allows.
+        ' behind it by setting the flag itself.
         Password_Is_True = True
         Dim TP As CSS.PlaceProperties = PlaceDataByNumber(CShort(Place))
         Dim HebDate As CSS.Hebrew_Date = CivilDateToHebrew_Date(ModCivilDate.CivilDate(CShort(Y), CShort(M), CShort(D), 12), TP.nTimeZone)

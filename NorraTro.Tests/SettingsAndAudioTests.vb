@@ -8,7 +8,7 @@ Public Class SettingsAndAudioTests
     Private Shared Sub Setup()
         MainPath = Path.Combine(Path.GetTempPath(), "gaps_" & Guid.NewGuid.ToString("N")) & "\"
         Directory.CreateDirectory(MainPath)
-        ' Behind the licence check only as NOTES §3 allows: the test sets it itself.
+        ' Behind the licence check: the test sets it itself.
         Password_Is_True = True
     End Sub
 

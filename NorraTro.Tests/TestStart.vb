@@ -78,7 +78,7 @@ Friend Module TestStart
         MainPath = ProgramFolder
         If Not Started Then
             Started = True
-            ' Behind the date engine's licence as the tests may be (NOTES §3): the year table is
+            ' Behind the date engine's licence, as the tests may be: the year table is
             ' built once, on the first Hebrew date, so it is built licensed before the start.
             Password_Is_True = True
             CivilDateToHebrew_Date(CivilDate(Now.Year, Now.Month, Now.Day, 12), 2)
