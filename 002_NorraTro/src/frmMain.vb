@@ -68,7 +68,7 @@ Public Class frmMain
             .conCivilDate = Today
             .AfterLoad = True
         End With
-        conState = 2
+        conState = State_RealTime
         conIsHide = pSettings.Is_Hide
         conCheckWebState = pSettings.CheckWebState
     End Sub
@@ -210,19 +210,19 @@ Public Class frmMain
     End Sub
 
     Private Sub tsbEdit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsbEdit.Click
-        conState = 0
+        conState = State_Edit
     End Sub
 
     Private Sub tsbSimulation_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsbSimulation.Click
-        conState = 1
+        conState = State_Simulation
     End Sub
 
     Private Sub tsbRealTime_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsbRealTime.Click
-        conState = 2
+        conState = State_RealTime
     End Sub
 
     Private Sub tsbEmergency_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsbEmergency.Click
-        conState = 3
+        conState = State_Emergency
         ucMain1.conShowEmergency = True
     End Sub
 

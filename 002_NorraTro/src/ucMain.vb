@@ -244,7 +244,7 @@ Public Class ucMain
                     DlgRes = MsgBox(cDictionary.SelectValue("אי אפשר לשנות תאריך במצב זמן אמת", Me.InterfaceLanguage) +
                         vbNewLine + cDictionary.SelectValue("האם ברצונך לעבור למצב סימולציה?", Me.InterfaceLanguage), vbYesNo + vbMsgBoxRight + vbMsgBoxRtlReading)
                     If DlgRes = MsgBoxResult.Yes Then
-                        frmMain.conState = 1
+                        frmMain.conState = State_Simulation
                         Me.conCivilDate = selCivilDate
                     End If
                 Else
@@ -275,12 +275,12 @@ Public Class ucMain
             ' during the minute after 02:00, for example 2.01 (about 02:00:36). It switches the
             ' main form to state 2.
             If myCivilDate.Hours > 2 And myCivilDate.Hours < 2.0166666666666666 Then
-                frmMain.conState = 2
+                frmMain.conState = State_RealTime
             End If
 
             frmMain.SetMeText(Me.InterfaceLanguage)
 
-            If Not conState = 0 Then
+            If Not conState = State_Edit Then
                 If Not bDifDate Then
                     Refresh_Suitable_Table()
                 End If
@@ -463,7 +463,7 @@ Public Class ucMain
             Static ex_sec As Integer
             If Now.TimeOfDay.TotalSeconds > ex_sec + 60 Or Now.TimeOfDay.TotalSeconds < ex_sec Then
                 ex_sec = Now.TimeOfDay.TotalSeconds
-                If frmMain.conState = 2 Then
+                If frmMain.conState = State_RealTime Then
                     ' Row 0's text is logged when no event was found.
                     If FirstEnableEvent < 0 Then
                         FirstEnableEvent = 0
