@@ -109,7 +109,6 @@ Public Class ucEmergency
         ' it sets, which is AlarmName.
         Me.RefreshBinding()
         SignRow(R1.Item("AlarmName"))
-        Dim IsOkExit As Boolean = False
         EditEvent_Sub(dvEmergencySounds(SelRowIndex))
         If Not frmEditEmergencySoundEvent.IsOkExit Then
             R1.Delete()
