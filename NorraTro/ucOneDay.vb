@@ -524,9 +524,6 @@ Partial Public Class ucOneDay
         If Bold Then FontStyl = FontStyle.Bold Else FontStyl = FontStyle.Regular
 
         Dim objSize As SizeF
-        Using MaxFnt As New Font(FontName, MaxFontSize, FontStyl)
-            objSize = grObj.MeasureString(Txt, MaxFnt)
-        End Using
 
         'Calculate optimal font size
         Dim NewFontSize As Single = MaxFontSize * Rect.Height / 60
