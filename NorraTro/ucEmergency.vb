@@ -245,14 +245,7 @@ Public Class ucEmergency
         Emergency_Sound_Sub(SelRowIndex)
     End Sub
     Friend Sub Emergency_Sound_Sub(ByVal Index As Short)
-        frmMain.LastFrmMainState = frmMain.conState
-        frmMain.conState = State_Emergency
-        PlayPause = 1
-        LoopCounter = 0
-        Play_Emergency_Sound(Index)
-        tmrEmergency.Enabled = True
-
-
+        PlayAlarm(Index)
     End Sub
 
     Friend Sub Play_Emergency_Sound(ByVal SelIndex As Short)
