@@ -304,13 +304,10 @@ Public Class ucEmergency
         End Select
     End Sub
     Private Sub StopPlay()
-        bsp.CloseClip()
+        tsbStop_Click_Sub()
 
         tsbPlay.Image = My.Resources.Z_Play
-        tsbPlay.Enabled = True
-        tsbStop.Enabled = False
         PlayPause = 1 'Play
-        tmrEmergency.Enabled = False
 
 
     End Sub
