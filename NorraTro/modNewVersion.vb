@@ -19,9 +19,9 @@ Module modNewVersion
             Const NOfFiles As Int16 = 3
             Dim ff(NOfFiles) As String : ff(0) = "****" : ff(1) = "cls_Check_Client_Status.dll" : ff(2) = "Proj_Get_IA_Data.dll" : ff(3) = "UpdateProgram.exe"
             Select Case Prog_Kind
-                Case "Alarm_IL" : UpdateProgramName = "http://www.product-updates.example/storage/updateFiles/" : ff(0) = "NorraTro.exe"
-                Case "Alarm_Puzzle" : UpdateProgramName = "http://www.product-updates.example/storage/updateFiles/" : ff(0) = "NorraTro.exe"
-                Case "Alarm_Pub", "Alarm_Doe" : UpdateProgramName = "http://www.school-updates.example/storage/updateFiles/" : ff(0) = "SollaNia.exe"
+                Case "Alarm_IL" : UpdateProgramName = "https://www.product-updates.example/storage/updateFiles/" : ff(0) = "NorraTro.exe"
+                Case "Alarm_Puzzle" : UpdateProgramName = "https://www.product-updates.example/storage/updateFiles/" : ff(0) = "NorraTro.exe"
+                Case "Alarm_Pub", "Alarm_Doe" : UpdateProgramName = "https://www.school-updates.example/storage/updateFiles/" : ff(0) = "SollaNia.exe"
             End Select
 
 
