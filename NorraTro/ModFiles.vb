@@ -178,6 +178,11 @@ Public Module ModFiles
             Dim ColumnType As String
             For k = 0 To Headers.Length - 1
                 ColumnType = DT.Columns(k).DataType.ToString
+                ' The Old writer's empty-value mark, "^^", in a column that is not text is read as
+                ' an empty cell.
+                If w(k) = "^^" AndAlso ColumnType <> "System.String" Then
+                    w(k) = ""
+                End If
                 ' Empty cells become False for Boolean and 0 for Int16. Other types keep the new
                 ' row's default, which is DBNull unless the column sets one.
                 If w(k).ToString = "" Then
@@ -280,7 +285,7 @@ Public Module ModFiles
         Dim t() As String = Strings.Split(AllText, vbCrLf)
         Dim Headers() As String = Strings.Split(t(0), vbTab)
         Dim ColumnsType() As String = Strings.Split(t(1), vbTab)
-        If Headers.Length = ColumnsType.Length Then
+        If Headers.Length = ColumnsType.Length AndAlso Not t(0).StartsWith("<Table Name:>") Then
             AllText = "<Table Name:> blablabla" & vbCrLf & AllText
             t = Strings.Split(AllText, vbCrLf)
         End If
@@ -319,6 +324,9 @@ Public Module ModFiles
             Dim ColumnType As String
             For k = 0 To UBound(Hdr)
                 ColumnType = DT.Columns(k).DataType.ToString
+                If w(k) = "^^" AndAlso ColumnType <> "System.String" Then
+                    w(k) = ""
+                End If
                 If w(k).ToString = "" Then
 
                     Select Case ColumnType
@@ -737,7 +745,7 @@ Public Module ModFiles
 
     End Sub
 
-    Public Sub ReadDataFileTabDelimited(ByVal FileName As String, ByRef DataArr(,) As String, ByVal ErrorCase As Boolean)
+    Public Sub ReadDataFileTabDelimited(ByVal FileName As String, ByRef DataArr(,) As String, ByRef ErrorCase As Boolean)
         Dim ColumnsWords() As String
         Dim ColumnsCount As Short
         Dim i As Short
