@@ -558,6 +558,8 @@ Module modKiddush
         Dim MM As Double
         MM = 0.7275 * MoonParallax(ET, TP) - 0.5667
         UTmoonset = Set_Rise_JD(TFD, TP, "Moon", MM, "Setting")
+        UTsunrise = Set_Rise_JD(TFD, TP, "Sun", -0.833, "Rising")
+        UTmoonrise = Set_Rise_JD(TFD, TP, "Moon", MM, "Rising")
         Dim LAG0 As Single
         LAG0 = (UTmoonset - UTsunset) * 24 * 60
 
