@@ -34,6 +34,21 @@ Public Class SettingsAndAudioTests
         Loaded = New cSettings
         Loaded.LoadSettings(MainPath & "Setting.txt")
         Assert.Equal(57, Loaded.ProtocolIndex)
+        ' The shared table readers: the Old writer's empty mark in a number and a Boolean column,
+        ' a New table of one column, and a failed read reported to the caller.
+        Dim Typed As New DataTable("Typed")
+        Typed.Columns.Add("Count", GetType(Integer)) : Typed.Columns.Add("On", GetType(Boolean))
+        Typed.Rows.Add()
+        Assert.False(ConvertStringToDataTable_Old(ConvertDataTableToString_Old(Typed)).Rows(0)("On"))
+        Assert.False(ConvertStringToDataTable_New(ConvertDataTableToString_Old(Typed)).Rows(0)("On"))
+        Dim One As New DataTable("One")
+        One.Columns.Add("Name") : One.Rows.Add("a")
+        Dim Back As DataTable = ConvertStringToDataTable_New(ConvertDataTableToString_New(One))
+        Assert.Equal("One", Back.TableName)
+        Assert.Equal("a", Back.Rows(0)("Name"))
+        Dim Arr(,) As String = Nothing, Failed As Boolean
+        ReadDataFileTabDelimited(MainPath & "none.txt", Arr, Failed)
+        Assert.True(Failed)
     End Sub
 
     <Fact>
@@ -121,6 +136,19 @@ Public Class SettingsAndAudioTests
         dvHolidaysNew = dtHolidaysNew.DefaultView
         dvHolidaysNew.Sort = Holi_Days
         Assert.True(Is_Holiday_New(CivilDate(Now.Year, Now.Month, Now.Day, 12)))
+        ' So does one in a holiday file saved without its Days column.
+        dtHolidaysNew.Columns.Remove(Holi_Days)
+        SaveSimpleDataTable(MainPath & "NoDays.hol", dtHolidaysNew)
+        OpenHolidaysNewTable(MainPath & "NoDays.hol")
+        Assert.True(Is_Holiday_New(CivilDate(Now.Year, Now.Month, Now.Day, 12)))
+        ' The sun and moon table's rise rows are that day's, not times of Julian Day 0.
+        Dim TP As CSS.PlaceProperties = PlaceDataByNumber(0)
+        Dim ListStr(60) As String, Checked(60) As Boolean
+        For n As Integer = 0 To 60 : Checked(n) = True : Next
+        Dim SunMoon As DataTable = DataCurrentMoonAndSunData(DateToJD(New Date(2024, 5, 1, 12, 0, 0), 3), TP, ListStr, Checked, 0)
+        ' In Jerusalem on 1 May 2024 (standard time) the sun rose at 4:53 and the moon at 1:18.
+        Assert.StartsWith("4:53", SunMoon.Select("Content = 'Sunrise'")(0)("Num2"))
+        Assert.StartsWith("1:18", SunMoon.Select("Content = 'Moon rise'")(0)("Num2"))
     End Sub
 
     <Fact>

@@ -72,13 +72,14 @@ Module modHolidaysNew
         AddColumnToTable(dtHolidaysNew, Holi_Name, GetType(String), "")
         AddColumnToTable(dtHolidaysNew, Holi_StartStr, GetType(String), "")
         AddColumnToTable(dtHolidaysNew, Holi_EndStr, GetType(String), "")
-        AddColumnToTable(dtHolidaysNew, Holi_Days, GetType(String), "")
+        AddColumnToTable(dtHolidaysNew, Holi_Days, GetType(Integer), 0)
         For i As Int16 = 0 To dtHolidaysNew.Rows.Count - 1
             Dim rowHolidays As DataRow = dtHolidaysNew.Rows(i)
             With rowHolidays
 
-                ' Display strings are rebuilt from Year/Month/Day on every load, not taken from
-                ' the file.
+                ' Days and the display strings are rebuilt from Year/Month/Day on every load, not
+                ' taken from the file.
+                .Item(Holi_Days) = TicksToDays(New Date(.Item(Holi_Year), .Item(Holi_Month), .Item(Holi_Day)).Ticks)
                 .Item(Holi_StartStr) = FormatDateTime(New Date(.Item(Holi_Year), .Item(Holi_Month), .Item(Holi_Day)), DateFormat.ShortDate)
                 ' End is the last day inclusive: Duration 1 gives the start date, and Duration 3
                 ' from the 10th gives the 12th.
